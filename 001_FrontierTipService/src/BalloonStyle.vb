@@ -7,4 +7,10 @@ Public Enum BalloonStyle
     ArrowUp = 7
     ArrowDown = 8
     Square = 9
+    TopLeft = 10
+    TopRight = 11
+    BottomLeft = 12
+    BottomRight = 13
+    BottomCenter = 14
+    VisualStudio = 15
 End Enum

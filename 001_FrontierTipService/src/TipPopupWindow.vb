@@ -60,7 +60,7 @@ Public Class TipPopupWindow
         End Select
     End Function
 
-    Public Sub New(headerText As String, bodyText As String, targetScreenPoint As Point, Optional autoCloseMs As Integer = 0, Optional reserveButtons As Boolean = False, Optional preferredArrow As BalloonStyle = BalloonStyle.Square)
+    Public Sub New(headerText As String, bodyText As String, targetScreenPoint As Point, Optional autoCloseMs As Integer = 0, Optional reserveButtons As Boolean = False, Optional preferredArrow As BalloonStyle = BalloonStyle.Square, Optional clickToClose As Boolean = True)
         _header = If(headerText, "")
         _body = If(bodyText, "")
         _targetScreenPoint = targetScreenPoint
@@ -77,7 +77,7 @@ Public Class TipPopupWindow
         Me.BackColor = Color.Magenta
         Me.TransparencyKey = Color.Magenta
 
-        AddHandler MyBase.MouseDown, AddressOf CloseOnClick
+        If clickToClose Then AddHandler MyBase.MouseDown, AddressOf CloseOnClick
 
         _timer = New Timer()
         ' When autoCloseMs is zero or negative, the timer is never started and only a click closes
