@@ -23,7 +23,7 @@ Partial Public Class Actor_Toolkit
     ' ===== Script infra =====
     Private _currentScriptPath As String
     Private _scriptDirty As Boolean
-    Private ReadOnly _runner As ScriptRunner
+    Private _runner As ScriptRunner
     Private _findDlg As FindReplaceForm
 
     Friend WithEvents FrontierActorControl12 As FrontierUtopia.FrontierActorControl
@@ -150,11 +150,11 @@ Partial Public Class Actor_Toolkit
         StopSpeakingActiveChild()
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         StopThenAnimateActiveChild()
     End Sub
 
-    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         StopActiveChild()
     End Sub
 
@@ -292,7 +292,7 @@ Partial Public Class Actor_Toolkit
         End Try
     End Sub
 
-    Private Sub InPropertiesViewerToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub InPropertiesViewerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InPropertiesViewerToolStripMenuItem.Click
         If (Form2.IsDisposed) Then Form2.Dispose()
         ' The form is only reparented when it is not already a child of this form.
         If (Form2.MdiParent Is Nothing OrElse Not ReferenceEquals(Form2.MdiParent, Me)) Then
@@ -306,7 +306,7 @@ Partial Public Class Actor_Toolkit
         Form2.OpenAndLoadAct()
     End Sub
 
-    Private Sub InDecompilerToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub InDecompilerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InDecompilerToolStripMenuItem.Click
         If (Form1.IsDisposed) Then Form1.Dispose()
         If (Form1.MdiParent Is Nothing OrElse Not ReferenceEquals(Form1.MdiParent, Me)) Then
             Form1.MdiParent = Me
@@ -328,20 +328,20 @@ Partial Public Class Actor_Toolkit
         FrontierActorControl1.PlayAction(20)
     End Sub
 
-    Private Sub FrontierCircleButtonControl2_Click(sender As Object, e As EventArgs)
+    Private Sub FrontierCircleButtonControl2_Click(sender As Object, e As EventArgs) Handles FrontierCircleButtonControl2.Click
         Panel4.Visible = False
         FrontierActorControl1.Visible = False
         FrontierPodiumControl1.Visible = False
         Panel3.Visible = False
     End Sub
 
-    Private Sub FrontierCircleButtonControl3_Click(sender As Object, e As EventArgs)
+    Private Sub FrontierCircleButtonControl3_Click(sender As Object, e As EventArgs) Handles FrontierCircleButtonControl3.Click
         Panel3.Hide()
         FrontierActorControl1.StopPlayback()
         FrontierActorControl1.PlayAction(10)
     End Sub
 
-    Private Sub AsPetToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AsPetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsPetToolStripMenuItem.Click
         Try
             Dim f As New PetForm With {
                 .ShowInTaskbar = True,
@@ -356,7 +356,7 @@ Partial Public Class Actor_Toolkit
         End Try
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         StopThenIdle()
     End Sub
 
@@ -491,22 +491,23 @@ Partial Public Class Actor_Toolkit
 
             Dim content As String = _scriptForm.TextBox1.Text
             File.WriteAllText(dlg.FileName, content, System.Text.Encoding.UTF8)
+            AddRecentFile(dlg.FileName)
         End Using
     End Sub
 
-    Private Sub SaveAsToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub SaveAsToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click
         SaveScriptAts()
     End Sub
 
-    Private Sub LoadToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LoadToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadToolStripMenuItem.Click
         LoadScriptAts()
     End Sub
 
-    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         LoadScriptAts()
     End Sub
 
-    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         SaveScript()
     End Sub
 
@@ -572,12 +573,9 @@ Partial Public Class Actor_Toolkit
             If Not atsPath.EndsWith(".ATS", StringComparison.OrdinalIgnoreCase) Then Exit Sub
 
             ' Load file into the script editor (and sync state)
-            Dim content As String = IO.File.ReadAllText(atsPath, System.Text.Encoding.UTF8)
             ' If the script window does not exist yet, this throws. The outer Catch then ends the
             ' method quietly.
-            _scriptForm.TextBox1.Text = content
-            _currentScriptPath = atsPath
-            _scriptDirty = False
+            OpenRecentScript(atsPath)
 
             If openForEdit Then
                 ' Show the Actor Stage window (this form) and bring Script into front
@@ -601,7 +599,7 @@ Partial Public Class Actor_Toolkit
         End Try
     End Sub
 
-    Private Sub RgnwndTimer_Tick(sender As Object, e As EventArgs)
+    Private Sub RgnwndTimer_Tick(sender As Object, e As EventArgs) Handles RgnwndTimer.Tick
         Dim NewForm As New RgnwndPropViewNoti
 
         ' Show the form (ShowInMdiParent already sets Visible = True)
@@ -621,6 +619,7 @@ Partial Public Class Actor_Toolkit
             File.WriteAllText(filePath, content, System.Text.Encoding.UTF8)
             _currentScriptPath = filePath
             _scriptDirty = False
+            AddRecentFile(filePath)
             Return True
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, "Save Error")
@@ -663,7 +662,7 @@ Partial Public Class Actor_Toolkit
     ''' skips the prompt whatever _scriptDirty says. Cancel, or a save that fails or is cancelled,
     ''' returns False.
     ''' </summary>
-    Private Function ConfirmSaveIfNeeded() As Boolean
+    Friend Function ConfirmSaveIfNeeded() As Boolean
         If _scriptForm Is Nothing OrElse _scriptForm.IsDisposed Then Return True
         If String.IsNullOrWhiteSpace(_scriptForm.TextBox1.Text) Then Return True
 
@@ -696,23 +695,44 @@ Partial Public Class Actor_Toolkit
     End Sub
 
     ' Show an open dialog for *.ATS and load into the editor (no auto-play here)
-    Private Sub LoadScriptAts()
+    Friend Sub LoadScriptAts()
         If _scriptForm Is Nothing OrElse _scriptForm.IsDisposed Then Return
         Using dlg As New OpenFileDialog()
             dlg.Filter = "Actor Toolkit Script (*.ATS)|*.ats|All Files (*.*)|*.*"
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-            Dim content As String = File.ReadAllText(dlg.FileName, System.Text.Encoding.UTF8)
-            _scriptForm.TextBox1.Text = content
-            _currentScriptPath = dlg.FileName
-            _scriptDirty = False
+            OpenRecentScript(dlg.FileName)
         End Using
     End Sub
 
-    Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Friend Sub OpenRecentScript(scriptPath As String)
+        _scriptForm.TextBox1.Text = File.ReadAllText(scriptPath, System.Text.Encoding.UTF8)
+        _currentScriptPath = scriptPath
+        _scriptDirty = False
+        AddRecentFile(scriptPath)
+    End Sub
+
+    ' An opened or saved script goes to the top of My.Settings.RecentFiles (the welcome window's Recent tab).
+    Private Sub AddRecentFile(scriptPath As String)
+        If My.Settings.RecentFiles Is Nothing Then My.Settings.RecentFiles = New System.Collections.Specialized.StringCollection
+        My.Settings.RecentFiles.Remove(scriptPath)
+        My.Settings.RecentFiles.Insert(0, scriptPath)
+        My.Settings.Save()
+    End Sub
+
+    ' Converts an .msh (MASH) script into script lines; the result is a new, unsaved script.
+    Friend Sub MSHScriptOpen()
+        Using dlg As New OpenFileDialog() With {.Filter = "MASH Script (*.MSH)|*.msh|All Files (*.*)|*.*"}
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+            _scriptForm.TextBox1.Text = New MashScriptConverter().ConvertMashToSelnenex(File.ReadAllText(dlg.FileName))
+            _currentScriptPath = Nothing
+        End Using
+    End Sub
+
+    Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click
         SaveScript()
     End Sub
 
-    Private Sub NewToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub NewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewToolStripMenuItem.Click
         If Not ConfirmSaveIfNeeded() Then Return
         ResetWorkspace2()
     End Sub
@@ -720,7 +740,7 @@ Partial Public Class Actor_Toolkit
     ''' <summary>
     ''' This differs from ResetWorkspace only in also unloading the agents held by the Agent window.
     ''' </summary>
-    Private Sub ResetWorkspace2()
+    Friend Sub ResetWorkspace2()
         ' Stop any currently playing script
         Try
             ' A failing Stop is ignored so that the stage and editor are still cleared.
@@ -756,11 +776,11 @@ Partial Public Class Actor_Toolkit
         System.Diagnostics.Process.Start("https://wiki.toolkit-home.example/wiki/Actor_Toolkit")
     End Sub
 
-    Private Sub ScriptToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ScriptToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScriptToolStripMenuItem.Click
 
     End Sub
 
-    Private Sub PlayScriptToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PlayScriptToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PlayScriptToolStripMenuItem.Click
         Try
             Dim agent1 As Form3Agent = Form3Agent.Instance
             _runner.RunHybrid(_stage, agent1, _scriptForm.TextBox1.Text)
@@ -784,7 +804,7 @@ Partial Public Class Actor_Toolkit
         End Try
     End Sub
 
-    Private Sub FindAndReplaceToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FindAndReplaceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FindAndReplaceToolStripMenuItem.Click
         ShowFindReplace()
     End Sub
 
@@ -810,7 +830,7 @@ Partial Public Class Actor_Toolkit
         _findDlg.Activate()
     End Sub
 
-    Private Sub StopScriptToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StopScriptToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StopScriptToolStripMenuItem.Click
         Try : _runner.Stop() : Catch : End Try
         FrontierActorControl1.Show()
         Panel4.Show()
@@ -818,7 +838,7 @@ Partial Public Class Actor_Toolkit
         FrontierPodiumControl1.Visible = True
     End Sub
 
-    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         ShowFindReplace()
     End Sub
 

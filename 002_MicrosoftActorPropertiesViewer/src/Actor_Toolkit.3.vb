@@ -29,7 +29,7 @@ Partial Public Class Actor_Toolkit
 
     End Sub
 
-    Private Sub Actor_Toolkit_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Actor_Toolkit_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing the MDI children below can lead back into this handler, so the flag makes the
         ' teardown run only once.
         If _closing Then Exit Sub
@@ -128,7 +128,7 @@ Partial Public Class Actor_Toolkit
 
     End Sub
 
-    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         ReadMe.Show()
     End Sub
 
@@ -136,7 +136,7 @@ Partial Public Class Actor_Toolkit
     ''' Stops the runner, hides and resets the stage, then hides the agents. Each step is guarded
     ''' separately so one failure does not skip the others.
     ''' </summary>
-    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
 
         Try
             If _runner IsNot Nothing Then _runner.Stop()
@@ -162,11 +162,11 @@ Partial Public Class Actor_Toolkit
 
     End Sub
 
-    Private Sub ForumsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ForumsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ForumsToolStripMenuItem.Click
         Process.Start("https://board.fan-site.example")
     End Sub
 
-    Private Sub WikiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub WikiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WikiToolStripMenuItem.Click
         Process.Start("https://wiki.fan-site.example")
     End Sub
 
@@ -178,7 +178,7 @@ Partial Public Class Actor_Toolkit
         MsgBox("This option may be unavailable in future releases of the SELNENEX (formerly Actor Toolkit).")
     End Sub
 
-    Private Sub OpenACTORSFolderToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OpenACTORSFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenACTORSFolderToolStripMenuItem.Click
 
         Try
             System.Diagnostics.Process.Start(Path.Combine(Application.StartupPath, "ACTORS"))

@@ -86,7 +86,7 @@ Partial Public Class Actor_Toolkit
         LayoutMdi(MdiLayout.TileHorizontal)
     End Sub
     Private Sub ArrangeIconsToolStripMenuItem_Click _
-    (ByVal sender As Object, ByVal e As System.EventArgs)
+    (ByVal sender As Object, ByVal e As System.EventArgs) Handles ArrangeIconsToolStripMenuItem.Click
         LayoutMdi(MdiLayout.ArrangeIcons)
     End Sub
     Private Sub CloseAllToolStripMenuItem_Click _
@@ -161,9 +161,9 @@ Partial Public Class Actor_Toolkit
         Return "Agent_AGENT"
     End Function
 
-    Private Sub Actor_Toolkit_Load(sender As Object, e As EventArgs)
+    Private Sub Actor_Toolkit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            Dim updatePath = System.IO.Path.Combine(Application.StartupPath, "updatechecker.exe")
+            Dim updatePath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "updatechecker.exe")
             Process.Start(updatePath)
         Catch ex As Exception
             MsgBox("The update checker executable was not found.")
@@ -210,6 +210,7 @@ Partial Public Class Actor_Toolkit
         ' Initialize
         _stage = New ActorStage()
         _engine = New ScriptEngine(_stage)
+        _runner = New ScriptRunner()
         _parser = New ScriptParser()
         _scriptForm = New ScriptForm()
 
@@ -225,13 +226,13 @@ Partial Public Class Actor_Toolkit
         agentForm.Show()
         agentForm.Location = New Point(0, 0)
 
-        AddHandler _scriptForm.TextBox1.TextChanged, AddressOf OnScriptTextChanged
+        AddHandler _scriptForm.TextBox1.TextChanged, AddressOf Script_TextChanged
 
         ' after _scriptForm is created:
         _stage.AppendScriptLine = Sub(line As String) _scriptForm.AppendLine(line)
 
 
-        _stage.ShouldRecord = Function() _scriptForm.RecordEnabled AndAlso Not _engine.IsPlaying
+        _stage.ShouldRecord = Function() _scriptForm.RecordEnabled AndAlso Not _engine.IsPlaying AndAlso Not _runner.IsPlayingBack
 
         Dim props As New Form3() With {
             .MdiParent = Me
@@ -248,7 +249,7 @@ Partial Public Class Actor_Toolkit
 
 
         FrontierActorControl1.SourceFile = My.Settings.AssistantPath
-
+        If My.Settings.EnableWelcomeWindow Then StartupWindow.Show(Me)
 
     End Sub
 

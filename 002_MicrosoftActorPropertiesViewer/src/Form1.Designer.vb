@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Form6
+Partial Class Form1
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -26,7 +26,7 @@ Partial Class Form6
         Me.Button1 = New System.Windows.Forms.Button()
         Me.btnExportPose = New System.Windows.Forms.Button()
         Me.btnPreviewPose = New System.Windows.Forms.Button()
-        Me.FrontierActorControl1 = New FrontierActorControl.FrontierActorControl()
+        Me.FrontierActorControl1 = New FrontierUtopia.FrontierActorControl()
         Me.cboActions = New System.Windows.Forms.ComboBox()
         Me.lblFile = New System.Windows.Forms.Label()
         Me.lblMeta = New System.Windows.Forms.Label()
@@ -90,7 +90,7 @@ Partial Class Form6
         'lblFile
         '
         Me.lblFile.AutoSize = True
-        Me.lblFile.Location = New System.Drawing.Point(321, 39)
+        Me.lblFile.Location = New System.Drawing.Point(194, 16)
         Me.lblFile.Name = "lblFile"
         Me.lblFile.Size = New System.Drawing.Size(39, 13)
         Me.lblFile.TabIndex = 6
@@ -112,7 +112,7 @@ Partial Class Form6
         Me.progress.Size = New System.Drawing.Size(100, 23)
         Me.progress.TabIndex = 8
         '
-        'Form6
+        'Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -126,8 +126,8 @@ Partial Class Form6
         Me.Controls.Add(Me.btnExportPose)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.btnLoad)
-        Me.Name = "Form6"
-        Me.Text = "Form6"
+        Me.Name = "Form1"
+        Me.Text = "Decompiler"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -136,7 +136,7 @@ Partial Class Form6
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents btnExportPose As System.Windows.Forms.Button
     Friend WithEvents btnPreviewPose As System.Windows.Forms.Button
-    Friend WithEvents FrontierActorControl1 As FrontierActorControl.FrontierActorControl
+    Friend WithEvents FrontierActorControl1 As FrontierUtopia.FrontierActorControl
     Friend WithEvents cboActions As System.Windows.Forms.ComboBox
     Friend WithEvents lblFile As System.Windows.Forms.Label
     Friend WithEvents lblMeta As System.Windows.Forms.Label

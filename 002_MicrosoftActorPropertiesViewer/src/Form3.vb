@@ -210,6 +210,10 @@ Public Class Form3
             Next
         End If
     End Sub
+    Public Function GetCurrentActorControl() As FrontierUtopia.FrontierActorControl
+        Return GetActiveSlot().ActorControl
+    End Function
+
     Private Function GetActiveSlot() As ActorSlotForm
         If Stage Is Nothing Then Throw New Exception("Please reset the application as something went wrong.")
         If _activeSlotId <= 0 Then Throw New Exception("No active actor loaded.")

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MUSHTest
+Partial Class MACETest
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -24,13 +24,13 @@ Partial Class MUSHTest
     Private Sub InitializeComponent()
         Me.SuspendLayout()
         '
-        'MUSHTest
+        'MACETest
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(355, 421)
-        Me.Name = "MUSHTest"
-        Me.Text = "MUSHTest"
+        Me.Name = "MACETest"
+        Me.Text = "MACE"
         Me.ResumeLayout(False)
 
     End Sub

@@ -4,7 +4,7 @@ Imports System.IO
 ''' Script text window that autosaves its text to a recovery file under AppData\SELNENEX\Recovery.
 ''' </summary>
 Public Class ScriptForm
-    Private ReadOnly RecoveryFolder As String =
+    Private Shared ReadOnly RecoveryFolder As String =
         Path.Combine(
         Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData),
         "SELNENEX", "Recovery")
@@ -76,6 +76,15 @@ Public Class ScriptForm
             End If
         Catch
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The welcome window's Autorecover: the open script window gets the newest file of the recovery folder.
+    ''' </summary>
+    Public Shared Sub OpenRecoveryFolder()
+        Dim newest = New DirectoryInfo(RecoveryFolder).GetFiles().OrderBy(Function(f) f.LastWriteTimeUtc).LastOrDefault()
+        Dim target = Application.OpenForms.OfType(Of ScriptForm)().FirstOrDefault()
+        If newest IsNot Nothing AndAlso target IsNot Nothing Then target.TextBox1.Text = File.ReadAllText(newest.FullName)
     End Sub
 
     Public Sub ClearRecoveryFile()

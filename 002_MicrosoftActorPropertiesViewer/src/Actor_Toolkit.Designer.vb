@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Graveyard
+Partial Public Class Actor_Toolkit
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,6 +22,65 @@ Partial Class Graveyard
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MenuStrip = New System.Windows.Forms.MenuStrip()
+        Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LoadToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveAsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InPropertiesViewerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InDecompilerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AsPetToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UndoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PasteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolBarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StatusBarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ScriptToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PlayScriptToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StopScriptToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FindAndReplaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CascadeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TileVerticalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TileHorizontalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ArrangeIconsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CloseAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ForumsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WikiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.PropertiesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenCHARSFolderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenACTORSFolderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton3 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton4 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripButton5 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton6 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton7 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton8 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton9 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.StatusStrip = New System.Windows.Forms.StatusStrip()
+        Me.ToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
+        Me.RgnwndTimer = New System.Windows.Forms.Timer(Me.components)
+        Me.lstTools = New System.Windows.Forms.ListBox()
+        Me.FrontierActorControl12 = New FrontierUtopia.FrontierActorControl()
         Me.FrontierPodiumControl1 = New FrontierUtopia.FrontierPodiumControl()
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.FrontierActorControl1 = New FrontierUtopia.FrontierActorControl()
@@ -43,6 +102,9 @@ Partial Class Graveyard
         Me.FrontierCircleButtonControl1 = New FrontierUtopia.FrontierCircleButtonControl()
         Me.FrontierLabelControl1 = New FrontierUtopia.FrontierLabelControl()
         Me.FrontierRgnwndControl1 = New FrontierUtopia.FrontierRgnwndControl()
+        Me.MenuStrip.SuspendLayout()
+        Me.ToolStrip.SuspendLayout()
+        Me.StatusStrip.SuspendLayout()
         Me.Panel4.SuspendLayout()
         Me.Panel3.SuspendLayout()
         Me.FrontierRgnwndControl3.SuspendLayout()
@@ -50,6 +112,7 @@ Partial Class Graveyard
         Me.FrontierRgnwndControl2.SuspendLayout()
         Me.FrontierRgnwndControl1.SuspendLayout()
         Me.SuspendLayout()
+        ' The guide, bottom right over the MDI area; Panel2 and Panel3 start hidden.
         '
         'FrontierPodiumControl1
         '
@@ -58,7 +121,7 @@ Partial Class Graveyard
         Me.FrontierPodiumControl1.ButtonHeightRatio = 0.55!
         Me.FrontierPodiumControl1.ButtonWidthRatio = 0.42!
         Me.FrontierPodiumControl1.ExitText = "EXIT"
-        Me.FrontierPodiumControl1.Location = New System.Drawing.Point(435, 376)
+        Me.FrontierPodiumControl1.Location = New System.Drawing.Point(847, 676)
         Me.FrontierPodiumControl1.LockHeightToRatio = False
         Me.FrontierPodiumControl1.MaxButtonSize = New System.Drawing.Size(160, 44)
         Me.FrontierPodiumControl1.MaxPodiumHeight = 90
@@ -79,7 +142,7 @@ Partial Class Graveyard
         Me.Panel4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Panel4.BackColor = System.Drawing.Color.Transparent
         Me.Panel4.Controls.Add(Me.FrontierActorControl1)
-        Me.Panel4.Location = New System.Drawing.Point(434, 232)
+        Me.Panel4.Location = New System.Drawing.Point(846, 532)
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(194, 147)
         Me.Panel4.TabIndex = 42
@@ -93,7 +156,7 @@ Partial Class Graveyard
         Me.FrontierActorControl1.OptionalSAPI4 = False
         Me.FrontierActorControl1.Sapi4DefaultModeGuid = ""
         Me.FrontierActorControl1.Size = New System.Drawing.Size(192, 144)
-        Me.FrontierActorControl1.SourceFile = "TMAFE_BETA.ACT"
+        Me.FrontierActorControl1.SourceFile = ""
         Me.FrontierActorControl1.TabIndex = 12
         Me.FrontierActorControl1.TransparencyColor = System.Drawing.Color.Empty
         '
@@ -105,7 +168,7 @@ Partial Class Graveyard
         Me.Panel3.Controls.Add(Me.FrontierCircleButtonControl2)
         Me.Panel3.Controls.Add(Me.FrontierLabelControl5)
         Me.Panel3.Controls.Add(Me.FrontierRgnwndControl3)
-        Me.Panel3.Location = New System.Drawing.Point(173, 307)
+        Me.Panel3.Location = New System.Drawing.Point(585, 607)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(264, 100)
         Me.Panel3.TabIndex = 41
@@ -209,7 +272,7 @@ Partial Class Graveyard
         Me.Panel2.Controls.Add(Me.FrontierOfficeButtonControl3)
         Me.Panel2.Controls.Add(Me.FrontierOfficeButtonControl2)
         Me.Panel2.Controls.Add(Me.FrontierRgnwndControl2)
-        Me.Panel2.Location = New System.Drawing.Point(366, 43)
+        Me.Panel2.Location = New System.Drawing.Point(778, 343)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(262, 189)
         Me.Panel2.TabIndex = 40
@@ -370,7 +433,7 @@ Partial Class Graveyard
         Me.FrontierLabelControl3.Caption = "are in beta, expect some bugs!"
         Me.FrontierLabelControl3.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FrontierLabelControl3.ForeColor = System.Drawing.Color.Black
-        Me.FrontierLabelControl3.Location = New System.Drawing.Point(384, 161)
+        Me.FrontierLabelControl3.Location = New System.Drawing.Point(796, 461)
         Me.FrontierLabelControl3.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.FrontierLabelControl3.Name = "FrontierLabelControl3"
         Me.FrontierLabelControl3.Size = New System.Drawing.Size(230, 20)
@@ -385,7 +448,7 @@ Partial Class Graveyard
         Me.FrontierLabelControl2.Caption = "Frontier Actor (and the Toolkit itself)"
         Me.FrontierLabelControl2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FrontierLabelControl2.ForeColor = System.Drawing.Color.Black
-        Me.FrontierLabelControl2.Location = New System.Drawing.Point(385, 142)
+        Me.FrontierLabelControl2.Location = New System.Drawing.Point(797, 442)
         Me.FrontierLabelControl2.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.FrontierLabelControl2.Name = "FrontierLabelControl2"
         Me.FrontierLabelControl2.Size = New System.Drawing.Size(230, 20)
@@ -405,7 +468,7 @@ Partial Class Graveyard
         Me.FrontierCircleButtonControl1.ForeColor = System.Drawing.Color.Black
         Me.FrontierCircleButtonControl1.ImagePaddingLeft = 6
         Me.FrontierCircleButtonControl1.ImagePaddingRight = 8
-        Me.FrontierCircleButtonControl1.Location = New System.Drawing.Point(454, 183)
+        Me.FrontierCircleButtonControl1.Location = New System.Drawing.Point(866, 483)
         Me.FrontierCircleButtonControl1.Name = "FrontierCircleButtonControl1"
         Me.FrontierCircleButtonControl1.Size = New System.Drawing.Size(104, 31)
         Me.FrontierCircleButtonControl1.SnapBackColorToParent = True
@@ -423,7 +486,7 @@ Partial Class Graveyard
         Me.FrontierLabelControl1.Caption = "Welcome to the Actor Toolkit! As"
         Me.FrontierLabelControl1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FrontierLabelControl1.ForeColor = System.Drawing.Color.Black
-        Me.FrontierLabelControl1.Location = New System.Drawing.Point(385, 122)
+        Me.FrontierLabelControl1.Location = New System.Drawing.Point(797, 422)
         Me.FrontierLabelControl1.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.FrontierLabelControl1.Name = "FrontierLabelControl1"
         Me.FrontierLabelControl1.Size = New System.Drawing.Size(230, 20)
@@ -454,17 +517,341 @@ Partial Class Graveyard
         Me.FrontierRgnwndControl1.DipOffset = 0
         Me.FrontierRgnwndControl1.DipSide = FrontierUtopia.FrontierRgnwndControl.DipSideEnum.Right
         Me.FrontierRgnwndControl1.DipStyle = FrontierUtopia.FrontierRgnwndControl.DipStyleEnum.Triangle
-        Me.FrontierRgnwndControl1.Location = New System.Drawing.Point(374, 110)
+        Me.FrontierRgnwndControl1.Location = New System.Drawing.Point(786, 410)
         Me.FrontierRgnwndControl1.Name = "FrontierRgnwndControl1"
         Me.FrontierRgnwndControl1.Padding = New System.Windows.Forms.Padding(9, 9, 9, 19)
         Me.FrontierRgnwndControl1.Size = New System.Drawing.Size(253, 120)
         Me.FrontierRgnwndControl1.TabIndex = 35
         '
-        'Graveyard
+        'MenuStrip
+        '
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.ViewToolStripMenuItem, Me.ScriptToolStripMenuItem, Me.WindowToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MenuStrip.Location = New System.Drawing.Point(0, 0)
+        Me.MenuStrip.MdiWindowListItem = Me.WindowToolStripMenuItem
+        Me.MenuStrip.Name = "MenuStrip"
+        Me.MenuStrip.Size = New System.Drawing.Size(1060, 24)
+        Me.MenuStrip.TabIndex = 0
+        Me.MenuStrip.Text = "MenuStrip"
+        '
+        'FileToolStripMenuItem
+        '
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.OpenToolStripMenuItem, Me.LoadToolStripMenuItem, Me.SaveToolStripMenuItem, Me.SaveAsToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Text = "&File"
+        '
+        'NewToolStripMenuItem
+        '
+        Me.NewToolStripMenuItem.Name = "NewToolStripMenuItem"
+        Me.NewToolStripMenuItem.Text = "&New"
+        '
+        'LoadToolStripMenuItem
+        '
+        Me.LoadToolStripMenuItem.Name = "LoadToolStripMenuItem"
+        Me.LoadToolStripMenuItem.Text = "&Load Script..."
+        '
+        'SaveToolStripMenuItem
+        '
+        Me.SaveToolStripMenuItem.Name = "SaveToolStripMenuItem"
+        Me.SaveToolStripMenuItem.Text = "&Save Script"
+        '
+        'SaveAsToolStripMenuItem
+        '
+        Me.SaveAsToolStripMenuItem.Name = "SaveAsToolStripMenuItem"
+        Me.SaveAsToolStripMenuItem.Text = "Save Script &As..."
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        '
+        'ExitToolStripMenuItem
+        '
+        Me.ExitToolStripMenuItem.Name = "ExitToolStripMenuItem"
+        Me.ExitToolStripMenuItem.Text = "E&xit"
+        '
+        'OpenToolStripMenuItem
+        '
+        Me.OpenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InPropertiesViewerToolStripMenuItem, Me.InDecompilerToolStripMenuItem, Me.AsPetToolStripMenuItem})
+        Me.OpenToolStripMenuItem.Name = "OpenToolStripMenuItem"
+        Me.OpenToolStripMenuItem.Text = "&Open"
+        '
+        'InPropertiesViewerToolStripMenuItem
+        '
+        Me.InPropertiesViewerToolStripMenuItem.Name = "InPropertiesViewerToolStripMenuItem"
+        Me.InPropertiesViewerToolStripMenuItem.Text = "In &Properties Viewer..."
+        '
+        'InDecompilerToolStripMenuItem
+        '
+        Me.InDecompilerToolStripMenuItem.Name = "InDecompilerToolStripMenuItem"
+        Me.InDecompilerToolStripMenuItem.Text = "In &Decompiler..."
+        '
+        'AsPetToolStripMenuItem
+        '
+        Me.AsPetToolStripMenuItem.Name = "AsPetToolStripMenuItem"
+        Me.AsPetToolStripMenuItem.Text = "As P&et..."
+        '
+        'EditToolStripMenuItem
+        '
+        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoToolStripMenuItem, Me.CutToolStripMenuItem, Me.CopyToolStripMenuItem, Me.PasteToolStripMenuItem})
+        Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
+        Me.EditToolStripMenuItem.Text = "&Edit"
+        '
+        'UndoToolStripMenuItem
+        '
+        Me.UndoToolStripMenuItem.Name = "UndoToolStripMenuItem"
+        Me.UndoToolStripMenuItem.Text = "&Undo"
+        '
+        'CutToolStripMenuItem
+        '
+        Me.CutToolStripMenuItem.Name = "CutToolStripMenuItem"
+        Me.CutToolStripMenuItem.Text = "Cu&t"
+        '
+        'CopyToolStripMenuItem
+        '
+        Me.CopyToolStripMenuItem.Name = "CopyToolStripMenuItem"
+        Me.CopyToolStripMenuItem.Text = "&Copy"
+        '
+        'PasteToolStripMenuItem
+        '
+        Me.PasteToolStripMenuItem.Name = "PasteToolStripMenuItem"
+        Me.PasteToolStripMenuItem.Text = "&Paste"
+        '
+        'ViewToolStripMenuItem
+        '
+        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolBarToolStripMenuItem, Me.StatusBarToolStripMenuItem})
+        Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
+        Me.ViewToolStripMenuItem.Text = "&View"
+        '
+        'ToolBarToolStripMenuItem
+        '
+        Me.ToolBarToolStripMenuItem.CheckOnClick = True
+        Me.ToolBarToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.ToolBarToolStripMenuItem.Name = "ToolBarToolStripMenuItem"
+        Me.ToolBarToolStripMenuItem.Text = "&Toolbar"
+        '
+        'StatusBarToolStripMenuItem
+        '
+        Me.StatusBarToolStripMenuItem.CheckOnClick = True
+        Me.StatusBarToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.StatusBarToolStripMenuItem.Name = "StatusBarToolStripMenuItem"
+        Me.StatusBarToolStripMenuItem.Text = "&Status Bar"
+        '
+        'ScriptToolStripMenuItem
+        '
+        Me.ScriptToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlayScriptToolStripMenuItem, Me.StopScriptToolStripMenuItem, Me.FindAndReplaceToolStripMenuItem})
+        Me.ScriptToolStripMenuItem.Name = "ScriptToolStripMenuItem"
+        Me.ScriptToolStripMenuItem.Text = "&Script"
+        '
+        'PlayScriptToolStripMenuItem
+        '
+        Me.PlayScriptToolStripMenuItem.Name = "PlayScriptToolStripMenuItem"
+        Me.PlayScriptToolStripMenuItem.Text = "&Play"
+        '
+        'StopScriptToolStripMenuItem
+        '
+        Me.StopScriptToolStripMenuItem.Name = "StopScriptToolStripMenuItem"
+        Me.StopScriptToolStripMenuItem.Text = "&Stop"
+        '
+        'FindAndReplaceToolStripMenuItem
+        '
+        Me.FindAndReplaceToolStripMenuItem.Name = "FindAndReplaceToolStripMenuItem"
+        Me.FindAndReplaceToolStripMenuItem.Text = "&Find and Replace..."
+        '
+        'WindowToolStripMenuItem
+        '
+        Me.WindowToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CascadeToolStripMenuItem, Me.TileVerticalToolStripMenuItem, Me.TileHorizontalToolStripMenuItem, Me.ArrangeIconsToolStripMenuItem, Me.CloseAllToolStripMenuItem})
+        Me.WindowToolStripMenuItem.Name = "WindowToolStripMenuItem"
+        Me.WindowToolStripMenuItem.Text = "&Window"
+        '
+        'CascadeToolStripMenuItem
+        '
+        Me.CascadeToolStripMenuItem.Name = "CascadeToolStripMenuItem"
+        Me.CascadeToolStripMenuItem.Text = "&Cascade"
+        '
+        'TileVerticalToolStripMenuItem
+        '
+        Me.TileVerticalToolStripMenuItem.Name = "TileVerticalToolStripMenuItem"
+        Me.TileVerticalToolStripMenuItem.Text = "Tile &Vertical"
+        '
+        'TileHorizontalToolStripMenuItem
+        '
+        Me.TileHorizontalToolStripMenuItem.Name = "TileHorizontalToolStripMenuItem"
+        Me.TileHorizontalToolStripMenuItem.Text = "Tile &Horizontal"
+        '
+        'ArrangeIconsToolStripMenuItem
+        '
+        Me.ArrangeIconsToolStripMenuItem.Name = "ArrangeIconsToolStripMenuItem"
+        Me.ArrangeIconsToolStripMenuItem.Text = "&Arrange Icons"
+        '
+        'CloseAllToolStripMenuItem
+        '
+        Me.CloseAllToolStripMenuItem.Name = "CloseAllToolStripMenuItem"
+        Me.CloseAllToolStripMenuItem.Text = "C&lose All"
+        '
+        'HelpToolStripMenuItem
+        '
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SearchToolStripMenuItem, Me.ForumsToolStripMenuItem, Me.WikiToolStripMenuItem, Me.ToolStripSeparator2, Me.PropertiesToolStripMenuItem, Me.OpenCHARSFolderToolStripMenuItem, Me.OpenACTORSFolderToolStripMenuItem, Me.ToolStripSeparator3, Me.AboutToolStripMenuItem})
+        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        Me.HelpToolStripMenuItem.Text = "&Help"
+        '
+        'SearchToolStripMenuItem
+        '
+        Me.SearchToolStripMenuItem.Name = "SearchToolStripMenuItem"
+        Me.SearchToolStripMenuItem.Text = "&Search"
+        '
+        'ForumsToolStripMenuItem
+        '
+        Me.ForumsToolStripMenuItem.Name = "ForumsToolStripMenuItem"
+        Me.ForumsToolStripMenuItem.Text = "&Forums"
+        '
+        'WikiToolStripMenuItem
+        '
+        Me.WikiToolStripMenuItem.Name = "WikiToolStripMenuItem"
+        Me.WikiToolStripMenuItem.Text = "&Wiki"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        '
+        'PropertiesToolStripMenuItem
+        '
+        Me.PropertiesToolStripMenuItem.Name = "PropertiesToolStripMenuItem"
+        Me.PropertiesToolStripMenuItem.Text = "P&roperties"
+        '
+        'OpenCHARSFolderToolStripMenuItem
+        '
+        Me.OpenCHARSFolderToolStripMenuItem.Name = "OpenCHARSFolderToolStripMenuItem"
+        Me.OpenCHARSFolderToolStripMenuItem.Text = "Open C&HARS folder"
+        '
+        'OpenACTORSFolderToolStripMenuItem
+        '
+        Me.OpenACTORSFolderToolStripMenuItem.Name = "OpenACTORSFolderToolStripMenuItem"
+        Me.OpenACTORSFolderToolStripMenuItem.Text = "Open &ACTORS folder"
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        '
+        'AboutToolStripMenuItem
+        '
+        Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
+        Me.AboutToolStripMenuItem.Text = "&About..."
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton3, Me.ToolStripButton4, Me.ToolStripSeparator4, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripDropDownButton1})
+        Me.ToolStrip.Location = New System.Drawing.Point(0, 24)
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.ToolStrip.Size = New System.Drawing.Size(1060, 25)
+        Me.ToolStrip.TabIndex = 1
+        Me.ToolStrip.Text = "ToolStrip"
+        '
+        'ToolStripButton1
+        '
+        Me.ToolStripButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.Text = "Home"
+        '
+        'ToolStripButton2
+        '
+        Me.ToolStripButton2.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton2.Name = "ToolStripButton2"
+        Me.ToolStripButton2.Text = "Stop and Idle"
+        '
+        'ToolStripButton3
+        '
+        Me.ToolStripButton3.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton3.Name = "ToolStripButton3"
+        Me.ToolStripButton3.Text = "Stop and Animate"
+        '
+        'ToolStripButton4
+        '
+        Me.ToolStripButton4.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton4.Name = "ToolStripButton4"
+        Me.ToolStripButton4.Text = "Stop"
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        '
+        'ToolStripButton5
+        '
+        Me.ToolStripButton5.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton5.Name = "ToolStripButton5"
+        Me.ToolStripButton5.Text = "Open"
+        '
+        'ToolStripButton6
+        '
+        Me.ToolStripButton6.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton6.Name = "ToolStripButton6"
+        Me.ToolStripButton6.Text = "Save"
+        '
+        'ToolStripButton7
+        '
+        Me.ToolStripButton7.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton7.Name = "ToolStripButton7"
+        Me.ToolStripButton7.Text = "Find"
+        '
+        'ToolStripButton8
+        '
+        Me.ToolStripButton8.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton8.Name = "ToolStripButton8"
+        Me.ToolStripButton8.Text = "Clear Stage"
+        '
+        'ToolStripButton9
+        '
+        Me.ToolStripButton9.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButton9.Name = "ToolStripButton9"
+        Me.ToolStripButton9.Text = "ReadMe"
+        '
+        'ToolStripDropDownButton1
+        '
+        Me.ToolStripDropDownButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
+        Me.ToolStripDropDownButton1.Text = "Legacy"
+        '
+        'StatusStrip
+        '
+        Me.StatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel})
+        Me.StatusStrip.Location = New System.Drawing.Point(0, 718)
+        Me.StatusStrip.Name = "StatusStrip"
+        Me.StatusStrip.Size = New System.Drawing.Size(1060, 22)
+        Me.StatusStrip.TabIndex = 2
+        Me.StatusStrip.Text = "StatusStrip"
+        '
+        'ToolStripStatusLabel
+        '
+        Me.ToolStripStatusLabel.Name = "ToolStripStatusLabel"
+        Me.ToolStripStatusLabel.Text = "Ready"
+        '
+        'RgnwndTimer
+        '
+        Me.RgnwndTimer.Enabled = True
+        Me.RgnwndTimer.Interval = 3000
+        '
+        'lstTools
+        '
+        Me.lstTools.Dock = System.Windows.Forms.DockStyle.Left
+        Me.lstTools.FormattingEnabled = True
+        Me.lstTools.IntegralHeight = False
+        Me.lstTools.Items.AddRange(New Object() {"Actor Toolkit v4.0", "Script", "Modules", "Decompiler (Module)", "Settings", "---------------------------------------------------", "Microsoft Actor", "Main", "Properties Viewer", "Decompiler", "Table Generator", "Character Size", "Background", "Screen Effects", "Sound Effects", "Desktop Actor", "Download Actors...", "---------------------------------------------------", "Microsoft Agent", "Main (Agent)", "Properties Viewer             1", "Character Size             1", "Table Generator        1", "Map Text", "Sing", "Speak Wave", "TTS Engines", "MACE (Module)", "Download Agents...", "---------------------------------------------------", "Miscellaneous", "Word Balloon Testkit", "Transparency Color...", "Show Guide", "Reset Assistant..."})
+        Me.lstTools.Location = New System.Drawing.Point(0, 49)
+        Me.lstTools.Name = "lstTools"
+        Me.lstTools.Size = New System.Drawing.Size(140, 669)
+        Me.lstTools.TabIndex = 3
+        '
+        'FrontierActorControl12
+        '
+        Me.FrontierActorControl12.Location = New System.Drawing.Point(0, 0)
+        Me.FrontierActorControl12.Name = "FrontierActorControl12"
+        Me.FrontierActorControl12.Size = New System.Drawing.Size(1, 1)
+        Me.FrontierActorControl12.TabIndex = 4
+        Me.FrontierActorControl12.Visible = False
+        '
+        'Actor_Toolkit
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 450)
+        Me.ClientSize = New System.Drawing.Size(1060, 740)
         Me.Controls.Add(Me.FrontierPodiumControl1)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.Panel3)
@@ -474,36 +861,84 @@ Partial Class Graveyard
         Me.Controls.Add(Me.FrontierCircleButtonControl1)
         Me.Controls.Add(Me.FrontierLabelControl1)
         Me.Controls.Add(Me.FrontierRgnwndControl1)
-        Me.Name = "Graveyard"
-        Me.Text = "Graveyard"
+        Me.Controls.Add(Me.FrontierActorControl12)
+        Me.Controls.Add(Me.lstTools)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Controls.Add(Me.MenuStrip)
+        Me.Controls.Add(Me.StatusStrip)
+        Me.IsMdiContainer = True
+        Me.MainMenuStrip = Me.MenuStrip
+        Me.Name = "Actor_Toolkit"
+        Me.Text = "Actor Toolkit"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.Panel4.ResumeLayout(False)
         Me.Panel3.ResumeLayout(False)
         Me.FrontierRgnwndControl3.ResumeLayout(False)
         Me.Panel2.ResumeLayout(False)
         Me.FrontierRgnwndControl2.ResumeLayout(False)
         Me.FrontierRgnwndControl1.ResumeLayout(False)
+        Me.MenuStrip.ResumeLayout(False)
+        Me.MenuStrip.PerformLayout()
+        Me.ToolStrip.ResumeLayout(False)
+        Me.ToolStrip.PerformLayout()
+        Me.StatusStrip.ResumeLayout(False)
+        Me.StatusStrip.PerformLayout()
         Me.ResumeLayout(False)
+        Me.PerformLayout()
 
     End Sub
-    Friend WithEvents FrontierPodiumControl1 As FrontierUtopia.FrontierPodiumControl
-    Friend WithEvents Panel4 As System.Windows.Forms.Panel
-    Friend WithEvents FrontierActorControl1 As FrontierUtopia.FrontierActorControl
-    Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents FrontierCircleButtonControl3 As FrontierUtopia.FrontierCircleButtonControl
     Friend WithEvents FrontierCircleButtonControl2 As FrontierUtopia.FrontierCircleButtonControl
     Friend WithEvents FrontierLabelControl5 As FrontierUtopia.FrontierLabelControl
     Friend WithEvents FrontierRgnwndControl3 As FrontierUtopia.FrontierRgnwndControl
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents FrontierBigOfficeButtonControl1 As FrontierUtopia.FrontierBigOfficeButtonControl
     Friend WithEvents FrontierLabelControl4 As FrontierUtopia.FrontierLabelControl
     Friend WithEvents FrontierOfficeButtonControl4 As FrontierUtopia.FrontierOfficeButtonControl
     Friend WithEvents FrontierOfficeButtonControl1 As FrontierUtopia.FrontierOfficeButtonControl
     Friend WithEvents FrontierOfficeButtonControl3 As FrontierUtopia.FrontierOfficeButtonControl
     Friend WithEvents FrontierOfficeButtonControl2 As FrontierUtopia.FrontierOfficeButtonControl
-    Friend WithEvents FrontierRgnwndControl2 As FrontierUtopia.FrontierRgnwndControl
-    Friend WithEvents FrontierLabelControl3 As FrontierUtopia.FrontierLabelControl
-    Friend WithEvents FrontierLabelControl2 As FrontierUtopia.FrontierLabelControl
-    Friend WithEvents FrontierCircleButtonControl1 As FrontierUtopia.FrontierCircleButtonControl
-    Friend WithEvents FrontierLabelControl1 As FrontierUtopia.FrontierLabelControl
-    Friend WithEvents FrontierRgnwndControl1 As FrontierUtopia.FrontierRgnwndControl
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InPropertiesViewerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InDecompilerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AsPetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScriptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlayScriptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StopScriptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FindAndReplaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CascadeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TileVerticalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TileHorizontalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArrangeIconsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ForumsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WikiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PropertiesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenACTORSFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton8 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
 End Class

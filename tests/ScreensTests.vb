@@ -1,0 +1,71 @@
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+Imports MicrosoftActorPropertiesViewer
+Imports Xunit
+
+' About, Download Actors, Settings and MACE (Module).
+Public Class ScreensTests
+
+    <Fact>
+    Public Sub AboutShowsTheAssemblyInfo()
+        Dim asm = GetType(About).Assembly
+        Using f As New About()
+            f.Show()
+            Assert.Equal(asm.GetCustomAttribute(Of AssemblyTitleAttribute)().Title, f.Controls("lblTitle").Text)
+            Assert.Equal("Version " & asm.GetName().Version.ToString(), f.Controls("lblVersion").Text)
+            Assert.Equal(If(asm.GetCustomAttribute(Of AssemblyCopyrightAttribute)()?.Copyright, ""), f.Controls("lblCopyright").Text)
+            Assert.Equal(If(asm.GetCustomAttribute(Of AssemblyDescriptionAttribute)()?.Description, ""), f.Controls("txtDescription").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DownloadSavesTheActorIntoActors()
+        Dim port = New Random().Next(20000, 40000)
+        Using listener As New HttpListener()
+            listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+            listener.Start()
+            listener.BeginGetContext(Sub(ar)
+                                         Dim ctx = listener.EndGetContext(ar)
+                                         ctx.Response.OutputStream.Write({65, 67, 84}, 0, 3)
+                                         ctx.Response.Close()
+                                     End Sub, Nothing)
+            Dim target = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS", "ScreensTest.ACT")
+            Using f As New ActDownload()
+                Assert.Equal("Saved " & target, f.DownloadActor("http://127.0.0.1:" & port & "/ScreensTest.ACT"))
+            End Using
+            Assert.Equal("ACT", File.ReadAllText(target))
+            File.Delete(target)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DownloadReportsABadAddressInsteadOfThrowing()
+        Using f As New ActDownload()
+            Assert.StartsWith("Could not download the actor: ", f.DownloadActor("http://127.0.0.1:1/Missing.ACT"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsSaveAndColourTheToolsList()
+        Using main As New Actor_Toolkit(), f As New SettingsDialogbox() With {.MdiParent = main}
+            f.Show()
+            f.Controls("btnListBack").BackColor = Color.Navy
+            f.Controls("btnListFore").BackColor = Color.Yellow
+            f.SaveSettings()
+            Dim tools = main.Controls.Find("lstTools", True)(0)
+            Assert.Equal({Color.Navy, Color.Yellow}, {tools.BackColor, tools.ForeColor})
+            Using again As New SettingsDialogbox()
+                again.Show()
+                Assert.Equal(Color.Navy, again.Controls("btnListBack").BackColor)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MaceThrowsWhenTheEditorIsMissing()
+        Using f As New MACETest()
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.LaunchAceDocked(Path.Combine(Path.GetTempPath(), "no-such-ace.exe")))
+        End Using
+    End Sub
+End Class
