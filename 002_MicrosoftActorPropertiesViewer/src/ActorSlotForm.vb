@@ -461,7 +461,7 @@ Partial Public Class ActorSlotForm
 
                     ' Releasing capture and then posing as a caption click makes Windows run its
                     ' own move loop. That loop ends with WM_EXITSIZEMOVE in WndProc.
-                    ReleaseCapture()
+                    Try : ReleaseCapture() : Catch : End Try
                     SendMessage(_owner.Handle, WM_NCLBUTTONDOWN, New IntPtr(HTCAPTION), IntPtr.Zero)
                     _owner.ForceTopMostNoActivate()
 

@@ -29,6 +29,7 @@ Public Class ActorStage
 
             ' Record drag/drop placements into the script editor via player recording.
             f.RequestRecordMoveTo = AddressOf OnSlotDrop_RecordMoveTo
+            f.RequestRecordLine = AddressOf RecordLine
 
             _slots(i) = f
         Next

@@ -87,7 +87,7 @@ Partial Public Class Actor_Toolkit
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        System.Diagnostics.Process.Start("https://toolkit-home.example")
+        Try : System.Diagnostics.Process.Start("https://toolkit-home.example") : Catch : End Try
     End Sub
 
     Private Sub FrontierCircleButtonControl1_Click(sender As Object, e As EventArgs) Handles FrontierCircleButtonControl1.Click
@@ -134,7 +134,7 @@ Partial Public Class Actor_Toolkit
 
     Private Sub FrontierOfficeButtonControl3_Click(sender As Object, e As EventArgs) Handles FrontierOfficeButtonControl3.Click
         Panel2.Hide()
-        System.Diagnostics.Process.Start("https://wiki.toolkit-home.example/wiki/Actor_Toolkit")
+        Try : System.Diagnostics.Process.Start("https://wiki.toolkit-home.example/wiki/Actor_Toolkit") : Catch : End Try
         FrontierActorControl1.Speak("Please check the Zenderel page for update information as a website is being created. If you are on the beta, please check for an update as soon as possible.")
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class Actor_Toolkit
         Dim actor = TryCast(ctrl, FrontierUtopia.FrontierActorControl)
         If actor IsNot Nothing Then
             actor.StopPlayback()
-            actor.PlayAction(1)
+            Try : actor.PlayAction(1) : Catch : End Try
             Exit Sub
         End If
 

@@ -119,7 +119,7 @@ Partial Public Class Actor_Toolkit
 
         ' Bring the MDI child to front
         If Me.ActiveMdiChild IsNot child Then child.Activate()
-        If Not Me.Focused Then Me.Activate()
+        If Not Me.ContainsFocus Then Me.Activate()
 
     End Sub
 
@@ -163,11 +163,11 @@ Partial Public Class Actor_Toolkit
     End Sub
 
     Private Sub ForumsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ForumsToolStripMenuItem.Click
-        Process.Start("https://board.fan-site.example")
+        Try : Process.Start("https://board.fan-site.example") : Catch : End Try
     End Sub
 
     Private Sub WikiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WikiToolStripMenuItem.Click
-        Process.Start("https://wiki.fan-site.example")
+        Try : Process.Start("https://wiki.fan-site.example") : Catch : End Try
     End Sub
 
     Private Sub FrontierPodiumControl1_DoubleClick(sender As Object, e As EventArgs) Handles FrontierPodiumControl1.DoubleClick

@@ -98,7 +98,7 @@ Partial Public Class Actor_Toolkit
     End Sub
 
     Private Sub SearchToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SearchToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("https://selriro.com")
+        Try : System.Diagnostics.Process.Start("https://selriro.com") : Catch : End Try
 
     End Sub
     Private _stage As ActorStage
@@ -317,7 +317,7 @@ Partial Public Class Actor_Toolkit
                 End If
 
             Case "Download Agents..."
-                Process.Start("https://selriro.com/search")
+                Try : Process.Start("https://selriro.com/search") : Catch : End Try
 
             Case "Download Actors..."
                 Me.OpenChildForm(Of ActDownload)()

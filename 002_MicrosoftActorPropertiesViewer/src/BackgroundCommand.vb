@@ -111,7 +111,8 @@ Public Class BackgroundCommand
 
     Private Shared Sub ReassertOverlayWindows()
         ReassertActorSlots()
-        ReassertMicrosoftAgentWindows()
+        ' EnumWindows/IsWindowVisible are missing where user32 is only emulated (Mono).
+        Try : ReassertMicrosoftAgentWindows() : Catch : End Try
     End Sub
 
     Private Shared Sub ReassertActorSlots()

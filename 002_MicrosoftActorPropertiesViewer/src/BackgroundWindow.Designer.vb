@@ -29,6 +29,9 @@ Partial Class BackgroundWindow
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 450)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.ShowInTaskbar = False
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.Name = "BackgroundWindow"
         Me.Text = "BackgroundWindow"
         Me.ResumeLayout(False)

@@ -6,12 +6,9 @@ Public Class BackgroundWindow
 
         Me.SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint, True)
         Me.UpdateStyles()
-        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-        Me.WindowState = FormWindowState.Maximized
         Me.StartPosition = FormStartPosition.Manual
         ' Bounds cover the primary screen only; other monitors stay uncovered.
         Me.Bounds = Screen.PrimaryScreen.Bounds
-        Me.ShowInTaskbar = False
         Me.TopMost = True
 
         Me.BackColor = Color.Black

@@ -91,9 +91,10 @@ Public Class CharacterSizeAgent
     End Sub
     ''' <summary>
     ''' Resizes live on every change and swallows errors, because this also fires while the form is
-    ''' loading.
+    ''' loading. Before the handle exists (InitializeComponent) it would reset the agent to 100.
     ''' </summary>
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
+        If Not IsHandleCreated Then Return
         Try
             Dim percent As Integer = CInt(Me.NumericUpDown1.Value)
             ApplyScale(percent)

@@ -276,7 +276,7 @@ Public Class Form2
 
     Private Sub FrontierActorControl1_Click(sender As Object, e As EventArgs) Handles FrontierActorControl1.Click
 
-        FrontierActorControl1.PlayAction(5)
+        Try : FrontierActorControl1.PlayAction(5) : Catch : End Try ' a prop may have no action 5
 
     End Sub
 

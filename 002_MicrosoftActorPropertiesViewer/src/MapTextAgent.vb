@@ -4,7 +4,7 @@ Public Class MapTextAgent
     ''' </summary>
     Private _exampleIndex As Integer = -1
     Private ReadOnly _examples() As MapTextExample = New MapTextExample() { _
-    New MapTextExample() With {.BeforeText = "Would you like to see my", .SpokenText = "rez-ooh-may", .BalloonText = "resume", .AfterText = "?"}, _
+    New MapTextExample() With {.BeforeText = "Would you like to see my ", .SpokenText = "rez-ooh-may", .BalloonText = "resume", .AfterText = "?"}, _
     New MapTextExample() With {.BeforeText = "", .SpokenText = "super cali fragi listic expi ali docious", .BalloonText = "Supercalifragilisticexpialidocious", .AfterText = ""}, _
     New MapTextExample() With {.BeforeText = "", .SpokenText = "evolution-ary", .BalloonText = "Evolutionary", .AfterText = ""}, _
     New MapTextExample() With {.BeforeText = "", .SpokenText = "too-shay! dar-tanyon!", .BalloonText = "Touche d'Artagnan!", .AfterText = ""}}
@@ -62,9 +62,9 @@ Public Class MapTextAgent
             ' The Agent \Map tag speaks the first quoted text and shows the second in the balloon;
             ' this unescaped form goes straight to the character.
             Dim speakText As String = before & "\Map=""" & spoken & """=""" & balloon & """\" & after
-            ' Quotes are doubled only for the script copy, because it sits inside a Speak("...")
-            ' string literal; say "hi" becomes say ""hi"".
-            Dim scriptedSpokenText As String = EscapeQuotes(before) & "\Map=""" & EscapeQuotes(spoken) & """=""" & EscapeQuotes(balloon) & """\" & EscapeQuotes(after)
+            ' Quotes, the tag's own too, are doubled only for the script copy, because it sits inside
+            ' a Speak("...") string literal; say "hi" becomes say ""hi"".
+            Dim scriptedSpokenText As String = EscapeQuotes(speakText)
 
             Dim scriptedLine As String = agentForm.MakeAgentLine("Speak(""" & scriptedSpokenText & """)")
             ' The line is recorded and appended before speaking, so it stays in the script even if

@@ -128,12 +128,12 @@ Public Class MashScriptConverter
     End Function
 
     Private Function Quote(ByVal value As String) As String
-        Return """" & value.Replace("""", "\""") & """"
+        Return """" & value.Replace("""", """""") & """"
     End Function
 
     Private Function FixSpeechText(ByVal value As String) As String
-        ' Doubled quotes from the old syntax become one quote, which Quote then escapes: He said
-        ' ""hi"" becomes "He said \"hi\"".
+        ' Doubled quotes from the old syntax become one quote, which Quote doubles again as script
+        ' lines read them: He said ""hi"" becomes "He said ""hi""".
         Return value.Replace("""""", """")
     End Function
 

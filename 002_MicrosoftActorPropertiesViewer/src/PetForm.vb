@@ -113,7 +113,7 @@ Public Class PetForm
     ' Drag it.
     Private Sub FrontierActorControl1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            ReleaseCapture()
+            Try : ReleaseCapture() : Catch : End Try
             ' ReleaseCapture frees the mouse from the control. WM_NCLBUTTONDOWN with HTCAPTION
             ' then makes Windows treat the press as a title-bar press, which moves the borderless
             ' form.

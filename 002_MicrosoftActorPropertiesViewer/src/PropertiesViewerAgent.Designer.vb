@@ -77,9 +77,9 @@ Partial Class PropertiesViewerAgent
         Me.GroupBox1.Controls.Add(Me.FrontierLabelControl9)
         Me.GroupBox1.Controls.Add(Me.GUIDTextbox)
         Me.GroupBox1.Controls.Add(Me.FrontierLabelControl8)
-        Me.GroupBox1.Controls.Add(Me.HeightTextbox)
-        Me.GroupBox1.Controls.Add(Me.FrontierLabelControl7)
         Me.GroupBox1.Controls.Add(Me.WidthTextbox)
+        Me.GroupBox1.Controls.Add(Me.FrontierLabelControl7)
+        Me.GroupBox1.Controls.Add(Me.HeightTextbox)
         Me.GroupBox1.Controls.Add(Me.FrontierLabelControl6)
         Me.GroupBox1.Controls.Add(Me.FrontierLabelControl5)
         Me.GroupBox1.Controls.Add(Me.ExtraDataTextbox)
@@ -98,7 +98,7 @@ Partial Class PropertiesViewerAgent
         '
         'HeightTextbox
         '
-        Me.HeightTextbox.Location = New System.Drawing.Point(97, 254)
+        Me.HeightTextbox.Location = New System.Drawing.Point(200, 254)
         Me.HeightTextbox.Name = "HeightTextbox"
         Me.HeightTextbox.ReadOnly = True
         Me.HeightTextbox.Size = New System.Drawing.Size(63, 20)
@@ -119,7 +119,7 @@ Partial Class PropertiesViewerAgent
         '
         'WidthTextbox
         '
-        Me.WidthTextbox.Location = New System.Drawing.Point(200, 254)
+        Me.WidthTextbox.Location = New System.Drawing.Point(97, 254)
         Me.WidthTextbox.Name = "WidthTextbox"
         Me.WidthTextbox.ReadOnly = True
         Me.WidthTextbox.Size = New System.Drawing.Size(63, 20)

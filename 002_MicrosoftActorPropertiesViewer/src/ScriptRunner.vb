@@ -103,6 +103,8 @@ Public Class ScriptRunner
                     allCommands.Add(ParseScreenTintCommand(line))
                 ElseIf line.StartsWith("ScreenEffect.ClearTint()", StringComparison.OrdinalIgnoreCase) Then
                     allCommands.Add(New ScreenTintCommand() With {.ClearOnly = True})
+                ElseIf line.StartsWith("SELNENEX.", StringComparison.OrdinalIgnoreCase) Then
+                    allCommands.Add(New SelnenexCommand() With {.Line = line})
                 ElseIf line.StartsWith("Agent_", StringComparison.OrdinalIgnoreCase) Then
 
                     ' The whole line is kept, and agentForm is passed as is, even when it is

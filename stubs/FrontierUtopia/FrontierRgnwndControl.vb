@@ -100,6 +100,7 @@ Public Class FrontierRgnwndControl
     Public Sub New()
         SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
         Controls.Add(ContentPanel)
+        AddHandler ContentPanel.Click, Sub(s, e) OnClick(e)
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)

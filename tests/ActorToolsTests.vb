@@ -1,0 +1,331 @@
+Imports System.Configuration
+Imports System.IO
+Imports System.Reflection
+Imports FrontierTipService
+Imports FrontierUtopia
+Imports MicrosoftActorPropertiesViewer
+Imports Xunit
+
+' Actor tools over the FrontierUtopia stand-in: Main (Actor) and its slots, Properties Viewer, Table Generator, Character Size,
+' Word Balloon Testkit, Desktop Actor, Transparency Color, the toolbar and Properties menu, the guide and Change assistant.
+Public Class ActorToolsTests
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Private Shared ReadOnly Asm As Assembly = GetType(Actor_Toolkit).Assembly
+    Private Shared ReadOnly Settings As ApplicationSettingsBase = CType(Asm.GetType("MicrosoftActorPropertiesViewer.My.MySettings").GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ApplicationSettingsBase)
+    Private Shared ReadOnly RecoveryFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SELNENEX", "Recovery", "scriptform_autosave.txt")
+    Private Shared ReadOnly Actors As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS")
+
+    Private Shared ReadOnly Assistant As String() = {"AssistantPath", "TMAFEChar", "SELRIROChar"}
+    Private Shared _saved As Object()
+
+    ' The program's main form (My.Forms.Actor_Toolkit) shown as at start with the default assistant; Quit closes it and
+    ' its welcome window and puts the assistant settings back.
+    Private Shared Function Start() As Actor_Toolkit
+        File.Delete(RecoveryFile)
+        _saved = Assistant.Select(Function(k) Settings(k)).ToArray()
+        Settings("AssistantPath") = "SELRIRO_BETA.ACT"
+        Dim forms = Asm.GetType("MicrosoftActorPropertiesViewer.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim main = CType(forms.GetType().GetProperty("Actor_Toolkit").GetValue(forms), Actor_Toolkit)
+        main.Show()
+        Return main
+    End Function
+    Private Shared Sub Quit(main As Actor_Toolkit)
+        Application.OpenForms.OfType(Of StartupWindow)().SingleOrDefault()?.Close()
+        main.Close()
+        File.Delete(RecoveryFile)
+        For k = 0 To 2
+            Settings(Assistant(k)) = _saved(k)
+        Next
+        Settings.Save()
+    End Sub
+
+    Private Shared Function Find(root As Control, name As String) As Control
+        Return root.Controls.Find(name, True).First(Function(c) c.FindForm() Is root)
+    End Function
+    Private Shared Sub Raise(c As Control, handler As String, e As EventArgs)
+        GetType(Control).GetMethod(handler, Hidden).Invoke(c, {e})
+    End Sub
+    Private Shared Sub Click(c As Control)
+        Raise(c, "OnClick", EventArgs.Empty)
+    End Sub
+    Private Shared Sub OpenTool(main As Actor_Toolkit, entry As String)
+        CType(main.Controls("lstTools"), ListBox).SelectedItem = entry
+        Raise(main.Controls("lstTools"), "OnDoubleClick", EventArgs.Empty)
+    End Sub
+    Private Shared Function Item(items As ToolStripItemCollection, name As String) As ToolStripItem
+        For Each i In items.OfType(Of ToolStripMenuItem)()
+            Dim found = If(i.Name = name, i, Item(i.DropDownItems, name))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+    Private Shared Sub Menu(main As Actor_Toolkit, name As String)
+        Item(CType(main.Controls("MenuStrip"), MenuStrip).Items, name).PerformClick()
+    End Sub
+
+    ' Answers the next dialog (Mono's) as a user would: a file dialog gets the file typed and Open (Cancel for Nothing),
+    ' any other dialog OK.
+    Private Shared Sub Answer(file As String)
+        Dim h As EventHandler = Nothing
+        h = Sub(s, e)
+                Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                If dlg Is Nothing Then Return
+                RemoveHandler Application.Idle, h
+                Dim owner = dlg.GetType().GetField("owner", Hidden).GetValue(dlg)
+                Dim part = Function(n As String) CType(GetType(FileDialog).GetField(n, Hidden).GetValue(owner), Control)
+                If TypeOf owner IsNot FileDialog Then
+                    CType(GetType(ColorDialog).GetField("okButton", Hidden).GetValue(owner), Button).PerformClick()
+                ElseIf file Is Nothing Then
+                    CType(part("cancelButton"), Button).PerformClick()
+                Else
+                    part("fileNameComboBox").Text = file
+                    CType(part("openSaveButton"), Button).PerformClick()
+                End If
+            End Sub
+        AddHandler Application.Idle, h
+    End Sub
+
+    ' Closes the newest tip balloon and gives its header.
+    Private Shared Function CloseTip() As String
+        Dim tip = Application.OpenForms.OfType(Of TipPopupWindow)().Last()
+        tip.Close()
+        Return CStr(GetType(TipPopupWindow).GetField("_header", Hidden).GetValue(tip))
+    End Function
+
+    ' The action the actor reports finished within two seconds of act (0 for none).
+    Private Shared Function Finished(actor As FrontierActorControl, act As Action) As Integer
+        Dim id = 0
+        Dim h As FrontierActorControl.ActionFinishedEventHandler = Sub(a) id = a
+        AddHandler actor.ActionFinished, h
+        act()
+        Dim t = Environment.TickCount
+        While id = 0 AndAlso Environment.TickCount - t < 2000
+            Application.DoEvents() : Threading.Thread.Sleep(10)
+        End While
+        RemoveHandler actor.ActionFinished, h
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub MainShowsPlaysSpeaksAndHidesAnActorShowsAPropAndTellsWhatsThis()
+        Dim main = Start()
+        Try
+            Dim f = main.MdiChildren.OfType(Of Form3)().Single(), script = main.MdiChildren.OfType(Of ScriptForm)().Single()
+            CType(Find(script, "CheckBox1"), CheckBox).Checked = True
+            CType(Find(f, "ComboBoxActors"), ComboBox).SelectedItem = "TMAFE"
+            Click(Find(f, "btnShow"))
+            Dim slot = f.Stage.Resolve("TMAFE")
+            Assert.Equal({"Tmafe", "actionUnknown (1)"}, {slot.ActorControl.CharacterName, Find(f, "ActionComboBox").Text})
+            Click(Find(f, "BtnPlay"))
+            Find(f, "TextBox2").Text = "Hi there"
+            Click(Find(f, "FrontierCircleButtonControl1"))
+            Click(Find(f, "FrontierCircleButtonControl2"))
+            Assert.Equal(31, Finished(slot.ActorControl, Sub() Click(Find(f, "btnHide"))))
+            Assert.False(slot.Visible)
+            CType(Find(f, "PropComboBox"), ComboBox).SelectedItem = "STAR"
+            Click(Find(f, "btnShowProp"))
+            Assert.Equal("Star", f.Stage.Resolve("Prop_STAR").ActorControl.CharacterName)
+            Assert.Equal({"Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "Actor_TMAFE.PlayAction(1)", "Actor_TMAFE.Speak(""Hi there"")",
+                          "Actor_TMAFE.HideActor()", "Prop_STAR.Form.ID = 2", "Prop_STAR.ShowActor()"},
+                         CType(Find(script, "TextBox1"), TextBox).Lines.Where(Function(l) l <> "").ToArray())
+
+            ' What's This? from the right-click menu of the control that was right-clicked.
+            Dim combo = Find(f, "ComboBoxActors")
+            Raise(combo, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            combo.ContextMenuStrip.Items("miWhatsThis").PerformClick()
+            Assert.Equal("Actor selector", CloseTip())
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    ' A press on a slot starts the drag: it selects the slot and is swallowed, also where ReleaseCapture is missing (Mono).
+    <Fact>
+    Public Sub PressOnASlotSelectsItWithoutReleaseCapture()
+        Dim stage As New ActorStage()
+        Dim slot = stage.GetSlot(3)
+        Dim filter = CType(GetType(ActorSlotForm).GetNestedType("SlotDragMessageFilter", BindingFlags.NonPublic).GetMethod("GetExisting").Invoke(Nothing, {slot}), IMessageFilter)
+        Assert.True(filter.PreFilterMessage(Message.Create(slot.ActorControl.Handle, &H201, IntPtr.Zero, IntPtr.Zero)))
+        Assert.Equal(3, stage.ActiveSlotId)
+    End Sub
+
+    <Fact>
+    Public Sub InPropertiesViewerShowsTheActorsPropertiesAndPlaysAnAction()
+        Dim main = Start()
+        Try
+            Answer(Path.Combine(Actors, "SELRIRO.act"))
+            Menu(main, "InPropertiesViewerToolStripMenuItem")
+            Dim pv = main.MdiChildren.OfType(Of Form2)().Single()
+            Assert.Equal({"Selriro", "2", "11", "128", "128", "0 KB"}, {"TextBox2", "TextBox3", "TextBox5", "TextBox6", "TextBox7", "TextBox4"}.Select(Function(n) Find(pv, n).Text).ToArray())
+            CType(Find(pv, "ActionComboBox"), ComboBox).SelectedIndex = 3
+            Dim actor = CType(Find(pv, "FrontierActorControl1"), FrontierActorControl)
+            Assert.Equal(4, Finished(actor, Sub() Click(Find(pv, "Button1"))))
+            ' A click on the figure plays action 5; the prop has none, which is no error.
+            Answer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PROPS", "STAR.ani"))
+            Click(Find(pv, "btnOpen"))
+            Assert.Equal("Star", Find(pv, "TextBox2").Text)
+            Click(actor)
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TableGeneratorBuildsTheActorTableAndCopiesIt()
+        Using f As New Form4()
+            f.Show()
+            Answer(Path.Combine(Actors, "TMAFE.act"))
+            Click(Find(f, "FrontierLabelControl1"))
+            Dim table = Find(f, "TextBox1").Text
+            Assert.Equal(String.Join(Environment.NewLine, "{{Actor data table", "| character name = Tmafe", "| file name = TMAFE.act",
+                "| description = A cheerful actor who waves, bows and dances.", "| pick me =TBA, YOU MAY LEAVE THIS BLANK FOR NOW!",
+                "| file size = 0 KB", "| animations = 13", "| width = 112px", "| height = 136px", "}}", ""), table)
+            Click(Find(f, "FrontierLabelControl2"))
+            Assert.Equal(table, Clipboard.GetText())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CharacterSizeScalesTheActiveActorAndRecordsIt()
+        Dim main = Start()
+        Try
+            Dim f = main.MdiChildren.OfType(Of Form3)().Single(), script = main.MdiChildren.OfType(Of ScriptForm)().Single()
+            CType(Find(script, "CheckBox1"), CheckBox).Checked = True
+            CType(Find(f, "ComboBoxActors"), ComboBox).SelectedItem = "SELRIRO"
+            Click(Find(f, "btnShow"))
+            OpenTool(main, "Character Size")
+            Dim size = main.MdiChildren.OfType(Of CharacterSize)().Single()
+            CType(Find(size, "NumericUpDown1"), NumericUpDown).Value = 150
+            Click(Find(size, "Button1"))
+            Dim slot = f.Stage.Resolve("SELRIRO")
+            Assert.Equal({150, 150}, {slot.ScalePercent, slot.ActorControl.ScalePercent})
+            Assert.Equal(New Size(288, 216), slot.ClientSize)
+            Assert.Equal("Actor_SELRIRO.SetScale(150)", CType(Find(script, "TextBox1"), TextBox).Lines.Last(Function(l) l <> ""))
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WordBalloonKitMirrorsTheBalloonAndFallsBackOnBadText()
+        Using f As New WordBalloonKit()
+            f.Show()
+            Dim balloon = CType(Find(f, "FrontierRgnwndControl1"), FrontierRgnwndControl)
+            Assert.Equal(balloon.CornerRadius.ToString(), Find(f, "FrontierEditControl5").Text)
+            Find(f, "FrontierEditControl1").Text = "60"
+            Find(f, "FrontierEditControl2").Text = "25"
+            Assert.Equal({60, 25}, {balloon.DipOffset, balloon.DipHeight})
+            Find(f, "FrontierEditControl2").Text = "abc"
+            Assert.Equal(10, balloon.DipHeight)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DesktopActorShowsThePickedActorDragsAndClosesWhenCancelled()
+        Using main As New Actor_Toolkit()
+            Answer(Path.Combine(Actors, "SELRIRO.act"))
+            OpenTool(main, "Desktop Actor")
+            Dim pet = Application.OpenForms.OfType(Of PetForm)().Single()
+            Dim actor = CType(pet.Controls("FrontierActorControl1"), FrontierActorControl)
+            Assert.Equal("Selriro", actor.CharacterName)
+            ' The press starts a drag of the pet window; Mono has no ReleaseCapture, and the press must not fail for it.
+            Raise(actor, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Raise(actor, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            pet.Close()
+            Answer(Nothing)
+            OpenTool(main, "Desktop Actor")
+            Assert.All(Application.OpenForms.OfType(Of PetForm)(), Sub(p) Assert.False(p.Visible))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TransparencyColorIsSaved()
+        Dim before = Settings("DefaultTransparencyColor")
+        Try
+            Using main As New Actor_Toolkit()
+                CType(GetType(Actor_Toolkit).GetProperty("ColorDialog1", Hidden).GetValue(main), ColorDialog).Color = Color.Teal
+                Answer(Nothing)
+                OpenTool(main, "Transparency Color...")
+            End Using
+            Assert.Equal(Color.Teal.ToArgb(), CType(Settings("DefaultTransparencyColor"), Color).ToArgb())
+        Finally
+            Settings("DefaultTransparencyColor") = before
+            Settings.Save()
+        End Try
+    End Sub
+
+    ' Stop and Idle, Stop and Animate and Stop act on the active child's FrontierActorControl1; Properties shows the sheet.
+    <Fact>
+    Public Sub ToolbarActsOnTheActiveChildsActorAndPropertiesShowsTheSheet()
+        Dim main = Start()
+        Try
+            Dim bar = CType(main.Controls("ToolStrip"), ToolStrip)
+            Assert.IsType(Of Form3)(main.ActiveMdiChild)
+            bar.Items("ToolStripButton2").PerformClick()   ' Main (Actor)'s own actor control has no file: nothing to play
+            main.OpenChildForm(Of Form2)()
+            Dim actor = CType(Find(main.ActiveMdiChild, "FrontierActorControl1"), FrontierActorControl)
+            actor.SourceFile = Path.Combine(Actors, "TMAFE.act")
+            Assert.Equal(1, Finished(actor, Sub() bar.Items("ToolStripButton2").PerformClick()))
+            Assert.Contains(Finished(actor, Sub() bar.Items("ToolStripButton3").PerformClick()), actor.Engine.GetActions())
+            Assert.Equal(0, Finished(actor, Sub()
+                                                actor.PlayAction(5)
+                                                bar.Items("ToolStripButton4").PerformClick()
+                                            End Sub))
+            Menu(main, "PropertiesToolStripMenuItem")
+            Application.OpenForms.Cast(Of Form)().Single(Function(x) x.Text = "Actor Properties").Close()
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GuideBalloonMenuOopsPodiumAndShowGuide()
+        Dim main = Start()
+        Try
+            Click(Find(main, "FrontierCircleButtonControl1"))   ' Okay! on the welcome balloon
+            Assert.False(main.Controls("FrontierRgnwndControl1").Visible)
+            Dim guide = Find(main, "FrontierActorControl1"), menu = main.Controls("Panel2"), podium = main.Controls("FrontierPodiumControl1"), ask = main.Controls("Panel3")
+            Click(guide)
+            Assert.True(menu.Visible)
+            Click(Find(main, "FrontierRgnwndControl2").Controls("ContentPanel"))   ' a click beside the buttons
+            Assert.Equal("Oops!", CloseTip())
+            Click(Find(main, "FrontierBigOfficeButtonControl1"))   ' Cancel
+            Assert.False(menu.Visible)
+            Click(podium)
+            Assert.True(ask.Visible)
+            Click(Find(main, "FrontierCircleButtonControl3"))   ' No
+            Assert.Equal({False, True}, {ask.Visible, guide.Visible})
+            Click(podium)
+            Click(Find(main, "FrontierCircleButtonControl2"))   ' Yes
+            Assert.Equal({False, False}, {guide.Visible, podium.Visible})
+            OpenTool(main, "Show Guide")
+            Assert.Equal({True, True}, {guide.Visible, podium.Visible})
+            Click(guide)
+            Click(Find(main, "FrontierOfficeButtonControl2"))   ' Open a properties window...
+            Assert.Single(main.MdiChildren.OfType(Of Form2)())
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChangeAssistantPicksAnotherActorAndResetAssistantBringsSelririoBack()
+        Dim main = Start()
+        Try
+            Click(Find(main, "FrontierActorControl1"))
+            Click(Find(main, "FrontierOfficeButtonControl4"))   ' Change assistant...
+            Dim pick = Application.OpenForms.OfType(Of PickMeForm)().Single()
+            Assert.Equal("Selriro", Find(pick, "FrontierLabelControl1").Text)
+            Click(Find(pick, "BackBtn"))   ' from the first actor back to the last
+            Assert.Equal("Tmafe", Find(pick, "FrontierLabelControl1").Text)
+            Click(Find(pick, "FrontierCircleButtonControl1"))   ' Pick Me!
+            Dim guide = CType(Find(main, "FrontierActorControl1"), FrontierActorControl)
+            Assert.Equal({Path.Combine(Actors, "TMAFE.act"), "Tmafe"}, {CStr(Settings("AssistantPath")), guide.CharacterName})
+            Assert.True(pick.IsDisposed)
+            OpenTool(main, "Reset Assistant...")
+            Assert.Equal({"SELRIRO_BETA.ACT", "Selriro"}, {CStr(Settings("AssistantPath")), guide.CharacterName})
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+End Class

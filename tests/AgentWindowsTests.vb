@@ -1,0 +1,160 @@
+Imports System.IO
+Imports System.Reflection
+Imports MicrosoftActorPropertiesViewer
+Imports Xunit
+
+' Agent tool windows acting on Form3Agent's active agent: Properties Viewer 1, Character Size 1,
+' Map Text, Sing, Speak Wave (whose Speak line with a wav plays back through TryExecuteScriptLineWait).
+Public Class AgentWindowsTests
+
+    Private Shared Function Find(f As Control, name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    Private Shared Sub Click(f As Form, name As String)
+        CType(Find(f, name), Button).PerformClick()
+    End Sub
+
+    ' "Main (Agent)" with a Script window whose Record box is set as given, ROBBY loaded and shown.
+    Private Shared Function MainAgent(record As Boolean) As Form3Agent
+        Dim script As New ScriptForm()
+        CType(Find(script, "CheckBox1"), CheckBox).Checked = record
+        Dim f As New Form3Agent() With {.ScriptUI = script}
+        f.Show()
+        CType(Find(f, "CharsListBox"), ListBox).SelectedItem = "ROBBY.acs"
+        Click(f, "BtnLoad")
+        Click(f, "btnShow")
+        Find(script, "TextBox1").Text = ""
+        Return f
+    End Function
+
+    Private Shared Function ScriptLines(f As Form3Agent) As String()
+        Return CType(Find(f.ScriptUI, "TextBox1"), TextBox).Lines.Where(Function(l) l <> "").ToArray()
+    End Function
+
+    ' The stand-in character window's text: name, [animation], balloon text.
+    Private Shared Function Label(a As AgentObjects.IAgentCtlCharacterEx) As Label
+        Return CType(GetType(AgentObjects.IAgentCtlCharacterEx).GetField("_label", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(a), Label)
+    End Function
+
+    ' Everything the character's window shows while the action runs.
+    Private Shared Function Shown(a As AgentObjects.IAgentCtlCharacterEx, act As Action) As String
+        Dim lbl = Label(a)
+        Dim seen As New List(Of String)
+        Dim h As EventHandler = Sub() seen.Add(lbl.Text)
+        AddHandler lbl.TextChanged, h
+        act()
+        RemoveHandler lbl.TextChanged, h
+        Return String.Join("|", seen)
+    End Function
+
+    <Fact>
+    Public Sub PropertiesViewerShowsACharacterAndPlaysAndStopsIt()
+        Using f As New PropertiesViewerAgent()
+            f.Show()
+            Dim load = GetType(PropertiesViewerAgent).GetMethod("LoadCharacterProperties", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim chars = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CHARS")
+            load.Invoke(f, {Path.Combine(chars, "ROBBY.acs")})
+            Assert.Equal({"Robby", "110", "140", "3", "Greet"}, {"NameTextbox", "WidthTextbox", "HeightTextbox", "AnimationCountTextbox", "AnimationCombobox"}.Select(Function(n) Find(f, n).Text))
+            ' The width box sits right of (and over) the "Width" label.
+            Dim box = Find(f, "WidthTextbox"), lbl = Find(f, "FrontierLabelControl7")
+            Assert.InRange(box.Left, lbl.Left, Find(f, "FrontierLabelControl6").Left)
+            Assert.True(box.Parent.Controls.GetChildIndex(box) < box.Parent.Controls.GetChildIndex(lbl))
+            Dim balloon = Find(f, "BalloonLabel")
+            Assert.True(balloon.Font.Bold AndAlso balloon.Font.Size = 8)
+            Assert.Equal(Color.FromArgb(&HE0, &HE0, &HFF).ToArgb(), balloon.BackColor.ToArgb())
+
+            Dim c = CType(GetType(PropertiesViewerAgent).GetField("Character", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), AgentObjects.IAgentCtlCharacterEx)
+            Click(f, "PlayAnimation")
+            Dim t = Date.Now.AddMilliseconds(500)
+            Do While Date.Now < t : Application.DoEvents() : Loop
+            Assert.True(c.Visible)
+            Assert.Contains("[Greet]", Label(c).Text)
+            Click(f, "Button1")
+            Assert.DoesNotContain("[Greet]", Label(c).Text)
+            ' A second file replaces the first under the same id.
+            load.Invoke(f, {Path.Combine(chars, "GENIE.acs")})
+            Assert.Equal("Genie", Find(f, "NameTextbox").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CharacterSizeReadsAppliesAndRecordsTheActiveAgentsSize()
+        Dim f = MainAgent(True)
+        Dim a = f.GetActiveAgent()
+        f.ApplyAgentSize(150)
+        Using s As New CharacterSizeAgent()
+            s.Show()
+            Dim n = CType(Find(s, "NumericUpDown1"), NumericUpDown)
+            Assert.Equal(150D, n.Value)
+            Assert.Equal(210, a.Height)
+            n.Value = 200
+            Assert.Equal(220, a.Width)
+            Click(s, "Button1")
+            Click(s, "AddtoBeginningBtn")
+            Assert.Equal({"Agent_ROBBY.SetSize(200)", "Agent_ROBBY.SetSize(200)"}, ScriptLines(f))
+        End Using
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MapTextSpeaksThroughTheActiveAgentAndRecordsIt()
+        Dim f = MainAgent(True)
+        Dim a = f.GetActiveAgent()
+        Using m As New MapTextAgent()
+            m.Show()
+            Click(m, "ExampleBtn")
+            Assert.Contains("Would you like to see my resume?", Shown(a, Sub() Click(m, "SpeakBtnMapText")))
+        End Using
+        Assert.Equal("Agent_ROBBY.Speak(""Would you like to see my \Map=""""rez-ooh-may""""=""""resume""""\?"")", ScriptLines(f).Single())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SingSingsTheSyllablesAndRecordsThem()
+        Dim f = MainAgent(True)
+        Dim a = f.GetActiveAgent()
+        Using s As New SingAgent()
+            s.Show()
+            Find(s, "TextBox1").Text = "do"
+            Find(s, "TextBox3").Text = "mi"
+            CType(Find(s, "ComboBox13"), ComboBox).SelectedItem = "2"
+            Assert.Contains("do mi", Shown(a, Sub() Click(s, "btnSingLine")))
+            Click(s, "KeyA")
+            Click(s, "AddToScriptBtn")
+        End Using
+        Assert.Equal({"Agent_ROBBY.Speak(""\Chr=""""Monotone""""\\Map=""""\Pit=52\\Spd=130\do \Pit=104\\Spd=130\mi""""=""""do mi""""\"")",
+                      "Agent_ROBBY.Speak(""\Chr=""""Monotone""""\\Map=""""\Pit=55\\Spd=130\La""""=""""La""""\"")"}, ScriptLines(f))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SpeakWaveSpeaksAWavFileAndItsLinePlaysBack()
+        Dim wav = Path.Combine(Path.GetTempPath(), "AgentWindowsTests.wav")
+        File.WriteAllBytes(wav, {})
+        Dim f = MainAgent(True)
+        Dim a = f.GetActiveAgent()
+        Using w As New SpeakWavAgent()
+            w.Show()
+            Find(w, "TextBox1").Text = wav
+            Find(w, "TextBox2").Text = "Hello, wave"
+            Assert.Contains("Hello, wave", Shown(a, Sub() Click(w, "SpeakBtn")))
+        End Using
+        Dim line = ScriptLines(f).Single()
+        Assert.Equal("Agent_ROBBY.Speak(""Hello, wave"", """ & wav & """)", line)
+        Assert.Contains("Hello, wave", Shown(a, Sub() f.TryExecuteScriptLineWait(line)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ToolsSpeakButRecordNothingWhileRecordIsOff()
+        Dim f = MainAgent(False)
+        Using m As New MapTextAgent()
+            m.Show()
+            Click(m, "ExampleBtn")
+            Assert.Contains("resume", Shown(f.GetActiveAgent(), Sub() Click(m, "SpeakBtnMapText")))
+        End Using
+        Assert.Empty(ScriptLines(f))
+        f.Close()
+    End Sub
+End Class

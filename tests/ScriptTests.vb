@@ -1,0 +1,330 @@
+Imports System.Configuration
+Imports System.IO
+Imports System.Reflection
+Imports MicrosoftActorPropertiesViewer
+Imports Xunit
+
+' Scripts (.ats) in the started program: command line, New/Open/Save, Play, Stop, Record, Find and Replace, autosave,
+' MSH, the Background/Screen Effects/Sound Effects tool windows; then the rules of the script language.
+Public Class ScriptTests
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Private Shared ReadOnly Asm As Assembly = GetType(Actor_Toolkit).Assembly
+    Private Shared ReadOnly RecoveryFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SELNENEX", "Recovery", "scriptform_autosave.txt")
+    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ScriptTests")).FullName
+
+    ' The program's main form (My.Forms.Actor_Toolkit) as the start shows it.
+    Private Shared Function Start() As Actor_Toolkit
+        File.Delete(RecoveryFile)
+        Dim forms = Asm.GetType("MicrosoftActorPropertiesViewer.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim main = CType(forms.GetType().GetProperty("Actor_Toolkit").GetValue(forms), Actor_Toolkit)
+        main.Show()
+        Return main
+    End Function
+    Private Shared Sub Quit(main As Actor_Toolkit)
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is StartupWindow OrElse TypeOf x Is BackgroundWindow).ToArray()
+            f.Close()
+        Next
+        main.Close()
+        File.Delete(RecoveryFile)
+    End Sub
+
+    Private Shared Function Find(root As Control, name As String) As Control
+        Return root.Controls.Find(name, True)(0)
+    End Function
+    Private Shared Function Box(main As Actor_Toolkit) As TextBox
+        Return CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "TextBox1"), TextBox)
+    End Function
+    Private Shared Function Lines(main As Actor_Toolkit) As String()
+        Return Box(main).Lines.Where(Function(l) l <> "").ToArray()
+    End Function
+    Private Shared Function Runner(main As Actor_Toolkit) As ScriptRunner
+        Return CType(GetType(Actor_Toolkit).GetField("_runner", Hidden).GetValue(main), ScriptRunner)
+    End Function
+    Private Shared Sub Raise(c As Control, handler As String, e As EventArgs)
+        GetType(Control).GetMethod(handler, Hidden).Invoke(c, {e})
+    End Sub
+    Private Shared Function Item(items As ToolStripItemCollection, name As String) As ToolStripItem
+        For Each i In items.OfType(Of ToolStripMenuItem)()
+            Dim found = If(i.Name = name, i, Item(i.DropDownItems, name))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+    Private Shared Sub Menu(main As Actor_Toolkit, name As String)
+        Item(CType(main.Controls("MenuStrip"), MenuStrip).Items, name).PerformClick()
+    End Sub
+    Private Shared Sub Tool(main As Actor_Toolkit, name As String)
+        CType(main.Controls("ToolStrip"), ToolStrip).Items(name).PerformClick()
+    End Sub
+    Private Shared Sub OpenTool(main As Actor_Toolkit, entry As String)
+        CType(main.Controls("lstTools"), ListBox).SelectedItem = entry
+        Raise(main.Controls("lstTools"), "OnDoubleClick", EventArgs.Empty)
+    End Sub
+    ' Pumps the program's messages until done() or the time is up.
+    Private Shared Sub Pump(done As Func(Of Boolean), Optional ms As Integer = 20000)
+        Dim t = Environment.TickCount
+        While Not done() AndAlso Environment.TickCount - t < ms
+            Application.DoEvents() : Threading.Thread.Sleep(10)
+        End While
+    End Sub
+    ' Types the file into the next (Mono) file dialog and presses Open/Save.
+    Private Shared Sub Answer(file As String)
+        Dim h As EventHandler = Nothing
+        h = Sub(s, e)
+                Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                If dlg Is Nothing Then Return
+                RemoveHandler Application.Idle, h
+                Dim owner = dlg.GetType().GetField("owner", Hidden).GetValue(dlg)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(owner), Control).Text = file
+                CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(owner), Button).PerformClick()
+            End Sub
+        AddHandler Application.Idle, h
+    End Sub
+    Private Shared Function Script(ParamArray lines As String()) As String
+        Return String.Join(Environment.NewLine, lines)
+    End Function
+
+    <Fact>
+    Public Sub CommandLinePlaysAnAtsAndWithEditOnlyOpensIt()
+        Dim home = Directory.CreateDirectory(Path.Combine(Dir, Guid.NewGuid().ToString("N"))).FullName
+        Dim run = Function(args As String, name As String)
+                      Dim ats = Path.Combine(home, name & ".ats")
+                      File.WriteAllText(ats, "SELNENEX.FileWrite(""" & Path.Combine(home, name & ".txt") & """, ""played"")")
+                      Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MicrosoftActorPropertiesViewer.exe") & """ " & args & " """ & ats & """") With {.UseShellExecute = False}
+                      psi.EnvironmentVariables("HOME") = Directory.CreateDirectory(Path.Combine(home, name)).FullName
+                      Return Process.Start(psi)
+                  End Function
+        Dim play = run("", "play"), edit = run("/edit", "edit")
+        Dim editRecovery = Path.Combine(home, "edit", ".config", "SELNENEX", "Recovery", "scriptform_autosave.txt")
+        Try
+            Pump(Function() File.Exists(Path.Combine(home, "play.txt")) AndAlso File.Exists(editRecovery), 40000)
+            Assert.Equal("played", File.ReadAllText(Path.Combine(home, "play.txt")))
+            ' The edited script sits in the script window (its autosave holds it) and did not play.
+            Assert.Equal(File.ReadAllText(Path.Combine(home, "edit.ats")), File.ReadAllText(editRecovery))
+            Assert.False(File.Exists(Path.Combine(home, "edit.txt")))
+        Finally
+            play.Kill() : edit.Kill()
+            Directory.Delete(home, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewOpenSaveAndSaveAsWriteAndReadTheScript()
+        Dim a = Path.Combine(Dir, "s1a.ats"), b = Path.Combine(Dir, "s1b.ats"), c = Path.Combine(Dir, "s1c.ats")
+        File.WriteAllText(a, "Actor_TMAFE.Form.ID = 1")
+        Dim main = Start()
+        Try
+            Answer(a) : Menu(main, "LoadToolStripMenuItem")
+            Assert.Equal("Actor_TMAFE.Form.ID = 1", Box(main).Text)
+            Box(main).AppendText(Environment.NewLine & "Actor_TMAFE.ShowActor()")
+            Menu(main, "SaveToolStripMenuItem")   ' to the opened file, without a dialog
+            Assert.Equal(Box(main).Text, File.ReadAllText(a))
+            Answer(b) : Menu(main, "SaveAsToolStripMenuItem")
+            Assert.Equal(Box(main).Text, File.ReadAllText(b))
+            Box(main).Clear()
+            Menu(main, "NewToolStripMenuItem")   ' an empty script is not asked about; the new one has no file
+            Box(main).Text = "Prop_STAR.ShowActor()"
+            Answer(c) : Tool(main, "ToolStripButton6")
+            Assert.Equal("Prop_STAR.ShowActor()", File.ReadAllText(c))
+            Answer(b) : Tool(main, "ToolStripButton5")
+            Assert.Equal(File.ReadAllText(b), Box(main).Text)
+        Finally
+            Quit(main)
+            File.Delete(a) : File.Delete(b) : File.Delete(c)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PlayRunsActorPropAgentScreenAndSelnenexLinesInOrder()
+        Dim out = Path.Combine(Dir, "s2.txt")
+        Dim main = Start()
+        Try
+            Box(main).Text = Script("\\ a comment", "Background.Color(""Blue"")", "Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.MoveTo(200, 300)",
+                "Actor_TMAFE.ShowActor()", "Actor_TMAFE.Speak(""Hello, there"", 300)", "Actor_TMAFE.PlayAction(3)", "Prop_STAR.Form.ID = 2",
+                "Prop_STAR.ShowActor()", "Agent_GENIE.Show()", "Agent_GENIE.Speak(""Hi"")", "ScreenEffect.Tint(""Red"", 80, 300)",
+                "SELNENEX.SetVar(""greeting"", ""hello"")", "SELNENEX.FileWrite(""" & out & """, ""SELNENEX.GetVar(""""greeting"""") SELNENEX.Math(6*7)"")",
+                "Actor_TMAFE.MoveTo(600, 350, 300)", "Actor_TMAFE.HideActor()", "Background.Clear()")
+            Menu(main, "PlayScriptToolStripMenuItem")
+            Dim back = Application.OpenForms.OfType(Of BackgroundWindow)().Single()
+            Assert.Equal(Color.Blue.ToArgb(), back.BackColor.ToArgb())
+            Dim tmafe = Runner(main).Stage.Resolve("TMAFE")
+            Assert.Equal({True, True}, {tmafe.Visible, Runner(main).IsPlayingBack})
+            Assert.Equal(New Point(200, 300), tmafe.Location)   ' the first MoveTo places it before Show
+            Assert.False(File.Exists(out))
+            Pump(Function() Not Runner(main).IsPlayingBack)
+            Assert.Equal("hello 42", File.ReadAllText(out))
+            Assert.Equal({False, True, True}, {tmafe.Visible, Runner(main).Stage.Resolve("Prop_STAR").Visible, Form3Agent.Instance.GetActiveAgent().Visible})
+            Assert.Equal(New Point(600, 350), tmafe.Location)
+            Assert.True(back.IsDisposed)
+        Finally
+            Quit(main)
+            File.Delete(out)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StopEndsThePlayAndClearStageHidesAndResetsActorsAndAgents()
+        Dim main = Start()
+        Try
+            Box(main).Text = Script("Actor_SELRIRO.Form.ID = 1", "Actor_SELRIRO.ShowActor()", "Agent_ROBBY.Show()",
+                                    "Actor_SELRIRO.Speak(""A long speech"", 8000)", "Actor_SELRIRO.PlayAction(3)")
+            Menu(main, "PlayScriptToolStripMenuItem")
+            Pump(Function() Form3Agent.Instance.GetActiveAgentId() = "ROBBY" AndAlso Form3Agent.Instance.GetActiveAgent().Visible)
+            Dim slot = Runner(main).Stage.Resolve("SELRIRO"), robby = Form3Agent.Instance.GetActiveAgent()
+            Menu(main, "StopScriptToolStripMenuItem")
+            Assert.Equal({False, False, True}, {Runner(main).IsPlayingBack, slot.Visible, robby.Visible})
+            Tool(main, "ToolStripButton8")
+            Pump(Function() Not robby.Visible, 2000)
+            Assert.Equal({False, False}, {robby.Visible, Runner(main).Stage.IsAliasBound("SELRIRO")})
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    ' Main (Actor) and Main (Agent) recording have their own tests; here a slot window's drop and Hide, not while a script plays.
+    <Fact>
+    Public Sub SlotWindowsRecordOnlyWhileNoScriptPlays()
+        Dim main = Start()
+        Try
+            CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "CheckBox1"), CheckBox).Checked = True
+            Box(main).Text = Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "")
+            Menu(main, "PlayScriptToolStripMenuItem")
+            Dim slot = Runner(main).Stage.Resolve("TMAFE")
+            Dim drop = Sub() Raise(slot, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            drop()
+            Pump(Function() Not Runner(main).IsPlayingBack)
+            drop()
+            slot.ContextMenuStrip.Items(0).PerformClick()   ' Hide
+            Assert.Equal({"Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", $"Actor_TMAFE.MoveTo({slot.Left},{slot.Top})", "TMAFE.HideActor()"}, Lines(main))
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    ' Find Next is wired twice (Handles and AddHandler); one press still moves one match on.
+    <Fact>
+    Public Sub FindNextAndReplaceWorkOnTheScript()
+        Dim main = Start()
+        Try
+            Box(main).Text = "Agent_A.Show() Agent_B.Show() Agent_C.Show()"
+            Tool(main, "ToolStripButton7")
+            Dim f = main.MdiChildren.OfType(Of FindReplaceForm)().Single()
+            Find(f, "txtFind").Text = "agent_"
+            Find(f, "txtReplace").Text = "X_"
+            CType(Find(f, "btnFindNext"), Button).PerformClick()
+            CType(Find(f, "btnFindNext"), Button).PerformClick()
+            Assert.Equal({15, 6}, {Box(main).SelectionStart, Box(main).SelectionLength})
+            CType(Find(f, "btnReplace"), Button).PerformClick()
+            Assert.Equal("Agent_A.Show() X_B.Show() Agent_C.Show()", Box(main).Text)
+            Assert.Equal(26, Box(main).SelectionStart)
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AutosaveWritesTheRecoveryFileAndAutorecoverReadsItBack()
+        Dim main = Start()
+        Try
+            Dim sf = main.MdiChildren.OfType(Of ScriptForm)().Single()
+            Dim timer = CType(GetType(ScriptForm).GetField("_AutoRecoverTimer", Hidden).GetValue(sf), Timer)
+            Assert.Equal({True, 10000}, {timer.Enabled, timer.Interval})
+            Box(main).Text = "Agent_GENIE.Show()"
+            GetType(Timer).GetMethod("OnTick", Hidden).Invoke(timer, {EventArgs.Empty})
+            Assert.Equal("Agent_GENIE.Show()", File.ReadAllText(RecoveryFile))
+            Box(main).Text = "Agent_GENIE.Hide()"
+            sf.Close()   ' a user close only minimises, after writing the file
+            Assert.Equal({False, True}, {sf.IsDisposed, sf.WindowState = FormWindowState.Minimized})
+            Assert.Equal("Agent_GENIE.Hide()", File.ReadAllText(RecoveryFile))
+            Box(main).Clear()
+            ScriptForm.OpenRecoveryFolder()
+            Assert.Equal("Agent_GENIE.Hide()", Box(main).Text)
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OpenMshConvertsTheMashScriptIntoScriptLines()
+        Dim msh = Path.Combine(Dir, "s7.msh")
+        File.WriteAllLines(msh, {"' MASH", "Dim Genie", "BGColor ""#0000FF""", "Genie.Show", "Set Req = Genie.Play ""Greet""", "WaitFor Req",
+                                 "Genie.Speak ""Say """"hi"""", friend""", "Genie.MoveTo 300, 200", "Genie.Width = 100", "Genie.Height = 121", "Genie.Hide"})
+        Dim main = Start()
+        Try
+            Dim welcome As New StartupWindow()
+            welcome.Show(main)
+            Answer(msh)
+            Raise(Find(welcome, "PictureBox5"), "OnDoubleClick", EventArgs.Empty)   ' Open MSH Script
+            Assert.Equal({"Background.Color(""Blue"")", "Agent_Genie.Show()", "Agent_Genie.Play(""Greet"")", "Agent_Genie.Speak(""Say """"hi"""", friend"")",
+                          "Agent_Genie.MoveTo(300, 200)", "Agent_Genie.SetSize(110)", "Agent_Genie.Hide()"}, Lines(main))
+        Finally
+            Quit(main)
+            File.Delete(msh)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BackgroundScreenAndSoundToolWindowsWriteLinesThatPlay()
+        Dim wav = Path.Combine(Dir, "a.wav")
+        Using w As New BinaryWriter(File.Create(wav))
+            w.Write("RIFF".ToCharArray()) : w.Write(36 + 800) : w.Write("WAVEfmt ".ToCharArray()) : w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1))
+            w.Write(8000) : w.Write(8000) : w.Write(CShort(1)) : w.Write(CShort(8)) : w.Write("data".ToCharArray()) : w.Write(800) : w.Write(New Byte(799) {})
+        End Using
+        Dim main = Start()
+        Try
+            OpenTool(main, "Background")
+            CType(Find(main.MdiChildren.OfType(Of Background)().Single(), "addToCurrentPstnBtn"), Button).PerformClick()
+            OpenTool(main, "Screen Effects")
+            Dim fx = main.MdiChildren.OfType(Of ScreenEffects)().Single()
+            Find(fx, "msBox").Text = "300"
+            CType(Find(fx, "AddToScriptBtn"), Button).PerformClick()
+            OpenTool(main, "Sound Effects")
+            Dim snd = main.MdiChildren.OfType(Of SoundEffects)().Single()
+            Find(snd, "TextBox1").Text = wav
+            CType(Find(snd, "AddToScriptbtn"), Button).PerformClick()
+            Assert.Equal({"Background.Color(""Black"")", "ScreenEffect.Tint(""Red"", 120, 300)", "SoundEffect.Play(""" & wav & """)"}, Lines(main))
+
+            Menu(main, "PlayScriptToolStripMenuItem")
+            Assert.Equal(Color.Black.ToArgb(), Application.OpenForms.OfType(Of BackgroundWindow)().Single().BackColor.ToArgb())
+            Dim tint = Application.OpenForms.OfType(Of ScreenTintWindow)().Single()
+            Assert.Equal({Color.Red.ToArgb(), 120 / 255.0}, {tint.BackColor.ToArgb(), tint.Opacity})
+            Pump(Function() tint.IsDisposed, 3000)
+            Assert.True(tint.IsDisposed)
+        Finally
+            Quit(main)
+            File.Delete(wav)
+        End Try
+    End Sub
+
+    ' ---- the rules the jobs rest on ----
+
+    <Fact>
+    Public Sub ParserReadsEachLineFormAndItsDefaults()
+        Dim cmds = New ScriptParser().Parse(Script("  ", "\\ comment", "actor_Bob.Form.ID = 3", "Bob.speak(""Hi, """"you"""""")",
+                                                    "Bob.Speak(""x"", 250)", "Bob.MoveTo(1, 2)", "Bob.Scale(5)", "Prop_STAR.PlayAction(2)"))
+        Assert.Equal({"BindSlotCommand", "SpeakCommand", "SpeakCommand", "MoveToCommand", "SetScaleCommand", "PlayActionCommand"}, cmds.Select(Function(c) c.GetType().Name).ToArray())
+        Assert.Equal({"Bob", "Bob", "Bob", "Bob", "Bob", "Prop_STAR"}, cmds.Select(Function(c) c.AliasName).ToArray())
+        Assert.Equal(3, CType(cmds(0), BindSlotCommand).SlotId)
+        Assert.Equal({"Hi, ""you""", "5000", "x", "250"}, {CType(cmds(1), SpeakCommand).Text, CType(cmds(1), SpeakCommand).DurationMs.ToString(), CType(cmds(2), SpeakCommand).Text, CType(cmds(2), SpeakCommand).DurationMs.ToString()})
+        Assert.Equal(600, CType(cmds(3), MoveToCommand).DurationMs)
+        Assert.Equal(2, CType(cmds(5), PlayActionCommand).ActionId)
+    End Sub
+
+    ' A bad line stops the play before anything runs; a line that fails while playing stops it there.
+    <Fact>
+    Public Sub BadLinesAreRefusedWithTheirMessage()
+        Dim stage As New ActorStage(), r As New ScriptRunner()
+        Dim err = Function(text As String) Assert.ThrowsAny(Of Exception)(Sub() r.RunHybrid(stage, Nothing, text)).Message
+        Assert.Equal("Unrecognized script line: Bob.Show", err("SELNENEX.SetVar(""a"", ""1"")" & vbLf & "Bob.Show"))
+        Assert.Equal("Unknown method: Dance", err("Actor_Bob.Dance()"))
+        Assert.Equal("Unknown background command: Background.Fade()", err("Background.Fade()"))
+        Assert.IsType(Of FormatException)(Assert.ThrowsAny(Of Exception)(Sub() r.RunHybrid(stage, Nothing, "Bob.PlayAction(wave)")))
+        Assert.Equal("Agent window is not open.", err("Agent_GENIE.Show()"))
+        Assert.Equal("Alias 'Bob' is not bound to a slot (missing Actor_Bob.Form.ID = N).", err("Actor_Bob.ShowActor()"))
+        Assert.Equal("Actor file not found for alias 'Nobody'. Expected: ACTORS\Nobody.act", err("Actor_Nobody.Form.ID = 1" & vbLf & "Actor_Nobody.ShowActor()"))
+        Using agents As New Form3Agent()
+            Assert.Equal("Unrecognized Agent line: Agent_NOBODY.Show()", Assert.ThrowsAny(Of Exception)(Sub() r.RunHybrid(stage, agents, "Agent_NOBODY.Show()")).Message)
+        End Using
+        Assert.False(r.IsPlayingBack)
+    End Sub
+End Class
