@@ -10,7 +10,7 @@ Public Class ScriptTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     Private Shared ReadOnly Asm As Assembly = GetType(Actor_Toolkit).Assembly
     Private Shared ReadOnly RecoveryFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SELNENEX", "Recovery", "scriptform_autosave.txt")
-    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ScriptTests")).FullName
+    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ScriptTests_" & Guid.NewGuid().ToString("N"))).FullName
 
     ' The program's main form (My.Forms.Actor_Toolkit) as the start shows it.
     Private Shared Function Start() As Actor_Toolkit

@@ -1,4 +1,3 @@
-Imports System.IO
 
 ''' <summary>
 ''' Downloads an actor file from an address into the ACTORS folder beside the exe, where the

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports AgentObjects
 ''' <summary>
 ''' This form builds a wiki data table from one Agent character file and copies it to the clipboard

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' "Main (Agent)": loads Microsoft Agent characters from CHARS (or any file), acts on the active one,
@@ -93,10 +91,11 @@ Public Class Form3Agent
     End Function
 
     ''' <summary>
-    ''' Lines are written only while the Script window's Record box is checked.
+    ''' Lines are written only while the Script window's Record box is checked and no script plays.
     ''' </summary>
     Public Sub AppendAgentLineToScript(line As String)
-        If ScriptUI IsNot Nothing AndAlso ScriptUI.RecordEnabled Then ScriptUI.AppendLine(line)
+        Dim stage = ScriptRunner.CurrentStage
+        If ScriptUI IsNot Nothing AndAlso ScriptUI.RecordEnabled AndAlso (stage Is Nothing OrElse stage.ShouldRecord Is Nothing OrElse stage.IsRecording()) Then ScriptUI.AppendLine(line)
     End Sub
 
     Public Sub InsertAgentLineAtTop(line As String)

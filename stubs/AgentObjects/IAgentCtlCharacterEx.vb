@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Text.RegularExpressions
 
 ' Stand-in for the Microsoft Agent server's character object (IAgentCtlCharacterEx), a class here.
 ' A character file is plain text: first line "[AgentCharacter]", then Key=Value lines naming the

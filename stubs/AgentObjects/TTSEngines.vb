@@ -4,7 +4,6 @@
 ' ModeID is the engine mode's GUID, LanguageID a decimal LCID (1033 = English, United States) and
 ' Gender the SAPI 4 value (0 neutral, 1 female, 2 male). Blank lines are skipped; without the file
 ' no engines are installed.
-Imports System.IO
 
 Partial Public Class Agent
     Public ReadOnly Property TTSEngines As List(Of TTSEngine)

@@ -8,8 +8,6 @@
 '   Actions=1,2,3,31,32
 ' ShowActor plays action 32 (Show) and HideActor action 31 (Hide). An action lasts about a second; speech lasts
 ' durationMs, or a time by the text's length. Both end with ActionFinished/SpeakFinished, not when stopped.
-Imports System.Drawing.Drawing2D
-Imports System.IO
 
 Public Class FrontierActorControl
     Inherits Control

@@ -1,8 +1,5 @@
 ' Stand-in for the small controls of FrontierUtopia.dll (label, buttons, podium, edit box, cursor overlay):
 ' each draws its Caption and raises Click; only the members the program uses are here.
-Imports System.Drawing.Drawing2D
-Imports System.Drawing.Text
-Imports System.Media
 
 Friend Module FrontierDraw
     ' Draws s in r with the control's font and colour; aliased text is drawn without anti-aliasing.

@@ -1,6 +1,5 @@
 ' Stand-in for FrontierUtopia.dll's FrontierRgnwndControl: a word balloon (rounded body with a dip on one side)
 ' that hosts ContentPanel inside its Padding.
-Imports System.Drawing.Drawing2D
 
 Public Class FrontierRgnwndControl
     Inherits UserControl
