@@ -1,88 +1,11 @@
-Imports System.Configuration
-Imports System.IO
-Imports System.Reflection
-Imports FrontierTipService
-Imports FrontierUtopia
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
 ' Actor tools over the FrontierUtopia stand-in: Main (Actor) and its slots, Properties Viewer, Table Generator, Character Size,
 ' Word Balloon Testkit, Desktop Actor, Transparency Color, the toolbar and Properties menu, the guide and Change assistant.
 Public Class ActorToolsTests
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private Shared ReadOnly Asm As Assembly = GetType(Actor_Toolkit).Assembly
-    Private Shared ReadOnly Settings As ApplicationSettingsBase = CType(Asm.GetType("MicrosoftActorPropertiesViewer.My.MySettings").GetProperty("Default", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ApplicationSettingsBase)
-    Private Shared ReadOnly RecoveryFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SELNENEX", "Recovery", "scriptform_autosave.txt")
     Private Shared ReadOnly Actors As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS")
 
-    Private Shared ReadOnly Assistant As String() = {"AssistantPath", "TMAFEChar", "SELRIROChar"}
-    Private Shared _saved As Object()
-
-    ' The program's main form (My.Forms.Actor_Toolkit) shown as at start with the default assistant; Quit closes it and
-    ' its welcome window and puts the assistant settings back.
-    Private Shared Function Start() As Actor_Toolkit
-        File.Delete(RecoveryFile)
-        _saved = Assistant.Select(Function(k) Settings(k)).ToArray()
-        Settings("AssistantPath") = "SELRIRO_BETA.ACT"
-        Dim forms = Asm.GetType("MicrosoftActorPropertiesViewer.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim main = CType(forms.GetType().GetProperty("Actor_Toolkit").GetValue(forms), Actor_Toolkit)
-        main.Show()
-        Return main
-    End Function
-    Private Shared Sub Quit(main As Actor_Toolkit)
-        Application.OpenForms.OfType(Of StartupWindow)().SingleOrDefault()?.Close()
-        main.Close()
-        File.Delete(RecoveryFile)
-        For k = 0 To 2
-            Settings(Assistant(k)) = _saved(k)
-        Next
-        Settings.Save()
-    End Sub
-
-    Private Shared Function Find(root As Control, name As String) As Control
-        Return root.Controls.Find(name, True).First(Function(c) c.FindForm() Is root)
-    End Function
-    Private Shared Sub Raise(c As Control, handler As String, e As EventArgs)
-        GetType(Control).GetMethod(handler, Hidden).Invoke(c, {e})
-    End Sub
-    Private Shared Sub Click(c As Control)
-        Raise(c, "OnClick", EventArgs.Empty)
-    End Sub
-    Private Shared Sub OpenTool(main As Actor_Toolkit, entry As String)
-        CType(main.Controls("lstTools"), ListBox).SelectedItem = entry
-        Raise(main.Controls("lstTools"), "OnDoubleClick", EventArgs.Empty)
-    End Sub
-    Private Shared Function Item(items As ToolStripItemCollection, name As String) As ToolStripItem
-        For Each i In items.OfType(Of ToolStripMenuItem)()
-            Dim found = If(i.Name = name, i, Item(i.DropDownItems, name))
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
-    Private Shared Sub Menu(main As Actor_Toolkit, name As String)
-        Item(CType(main.Controls("MenuStrip"), MenuStrip).Items, name).PerformClick()
-    End Sub
-
-    ' Answers the next dialog (Mono's) as a user would: a file dialog gets the file typed and Open (Cancel for Nothing),
-    ' any other dialog OK.
-    Private Shared Sub Answer(file As String)
-        Dim h As EventHandler = Nothing
-        h = Sub(s, e)
-                Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
-                If dlg Is Nothing Then Return
-                RemoveHandler Application.Idle, h
-                Dim owner = dlg.GetType().GetField("owner", Hidden).GetValue(dlg)
-                Dim part = Function(n As String) CType(GetType(FileDialog).GetField(n, Hidden).GetValue(owner), Control)
-                If TypeOf owner IsNot FileDialog Then
-                    CType(GetType(ColorDialog).GetField("okButton", Hidden).GetValue(owner), Button).PerformClick()
-                ElseIf file Is Nothing Then
-                    CType(part("cancelButton"), Button).PerformClick()
-                Else
-                    part("fileNameComboBox").Text = file
-                    CType(part("openSaveButton"), Button).PerformClick()
-                End If
-            End Sub
-        AddHandler Application.Idle, h
+    ' Some tests make the main form without Start: a recovery file left behind must not stop them.
+    Public Sub New()
+        DeleteRecoveryFile()
     End Sub
 
     ' Closes the newest tip balloon and gives its header.
@@ -98,10 +21,7 @@ Public Class ActorToolsTests
         Dim h As FrontierActorControl.ActionFinishedEventHandler = Sub(a) id = a
         AddHandler actor.ActionFinished, h
         act()
-        Dim t = Environment.TickCount
-        While id = 0 AndAlso Environment.TickCount - t < 2000
-            Application.DoEvents() : Threading.Thread.Sleep(10)
-        End While
+        Pump(Function() id <> 0, 2000)
         RemoveHandler actor.ActionFinished, h
         Return id
     End Function
@@ -240,18 +160,12 @@ Public Class ActorToolsTests
 
     <Fact>
     Public Sub TransparencyColorIsSaved()
-        Dim before = Settings("DefaultTransparencyColor")
-        Try
-            Using main As New Actor_Toolkit()
-                CType(GetType(Actor_Toolkit).GetProperty("ColorDialog1", Hidden).GetValue(main), ColorDialog).Color = Color.Teal
-                Answer(Nothing)
-                OpenTool(main, "Transparency Color...")
-            End Using
+        Using kept = KeepSettings(), main As New Actor_Toolkit()
+            CType(GetType(Actor_Toolkit).GetProperty("ColorDialog1", Hidden).GetValue(main), ColorDialog).Color = Color.Teal
+            Answer(Nothing)
+            OpenTool(main, "Transparency Color...")
             Assert.Equal(Color.Teal.ToArgb(), CType(Settings("DefaultTransparencyColor"), Color).ToArgb())
-        Finally
-            Settings("DefaultTransparencyColor") = before
-            Settings.Save()
-        End Try
+        End Using
     End Sub
 
     ' Stop and Idle, Stop and Animate and Stop act on the active child's FrontierActorControl1; Properties shows the sheet.
@@ -310,6 +224,7 @@ Public Class ActorToolsTests
 
     <Fact>
     Public Sub ChangeAssistantPicksAnotherActorAndResetAssistantBringsSelririoBack()
+        Dim kept = KeepSettings()
         Dim main = Start()
         Try
             Click(Find(main, "FrontierActorControl1"))
@@ -326,6 +241,7 @@ Public Class ActorToolsTests
             Assert.Equal({"SELRIRO_BETA.ACT", "Selriro"}, {CStr(Settings("AssistantPath")), guide.CharacterName})
         Finally
             Quit(main)
+            kept.Dispose()
         End Try
     End Sub
 End Class

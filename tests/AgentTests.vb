@@ -1,26 +1,23 @@
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
 ' "Main (Agent)" (Form3Agent) over the AgentObjects stand-in, with the sample characters in CHARS.
 Public Class AgentTests
-
-    Private Shared Sub Click(f As Form, name As String)
-        CType(f.Controls.Find(name, True)(0), Button).PerformClick()
+    ' A Script window is made here: a recovery file left behind must not stop it.
+    Public Sub New()
+        DeleteRecoveryFile()
     End Sub
 
     <Fact>
     Public Sub MainAgentRecordsItsActionsAndPlaysThemBack()
         Dim script As New ScriptForm()
-        CType(script.Controls.Find("CheckBox1", True)(0), CheckBox).Checked = True
+        CType(Find(script, "CheckBox1"), CheckBox).Checked = True
         Using f As New Form3Agent() With {.ScriptUI = script}
             f.Show()
-            CType(f.Controls.Find("CharsListBox", True)(0), ListBox).SelectedItem = "GENIE.acs"
+            CType(Find(f, "CharsListBox"), ListBox).SelectedItem = "GENIE.acs"
             Click(f, "BtnLoad")
             Click(f, "btnShow")
             Click(f, "BtnPlay")
-            f.Controls.Find("TextBox2", True)(0).Text = "Say ""hi"", Genie"
+            Find(f, "TextBox2").Text = "Say ""hi"", Genie"
             Click(f, "BtnSpeak")
-            Dim lines = CType(script.Controls.Find("TextBox1", True)(0), TextBox).Lines.Where(Function(l) l <> "").ToArray()
+            Dim lines = CType(Find(script, "TextBox1"), TextBox).Lines.Where(Function(l) l <> "").ToArray()
             Assert.Equal({"Agent_GENIE.Show()", "Agent_GENIE.Play(""Greet"")", "Agent_GENIE.Speak(""Say """"hi"""", Genie"")"}, lines)
 
             f.UnloadAllAgentsNoRecord()

@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
 ' "TTS Engines" and "Table Generator        1" (Agent tools, AgentObjects stand-in).
 Public Class AgentToolsTests
 
@@ -10,7 +5,7 @@ Public Class AgentToolsTests
     Public Sub TtsEnginesListsTheEnginesTheServerReports()
         Using f As New TTSEnginesAgent()
             f.Show()
-            Dim items = CType(f.Controls.Find("ListView1", True)(0), ListView).Items
+            Dim items = CType(Find(f, "ListView1"), ListView).Items
             Assert.Equal(File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CHARS", "TTSENGINES.txt")).Length, items.Count)
             Assert.Equal({"{CA141FD0-AC7F-11D1-97A3-006008273001}", "Adult Female #1, American English (TruVoice)", "English (United States)", "Female"},
                          items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
@@ -30,9 +25,8 @@ Public Class AgentToolsTests
                 "| width = 128px", "| height = 126px", "}}", ""), table)
             ' The character is unloaded again, so the next file loads under the same id.
             Assert.Equal(table, f.BuildTable(acs))
-            f.Controls.Find("TextBox1", True)(0).Text = table
-            Dim copy = f.Controls.Find("PictureBox2", True)(0)
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(copy, {EventArgs.Empty})
+            Find(f, "TextBox1").Text = table
+            Click(Find(f, "PictureBox2"))
             Assert.Equal(table, Clipboard.GetText())
         End Using
     End Sub

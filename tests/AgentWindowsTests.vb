@@ -1,24 +1,15 @@
-Imports System.IO
-Imports System.Reflection
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
 ' Agent tool windows acting on Form3Agent's active agent: Properties Viewer 1, Character Size 1,
 ' Map Text, Sing, Speak Wave (whose Speak line with a wav plays back through TryExecuteScriptLineWait).
 Public Class AgentWindowsTests
-
-    Private Shared Function Find(f As Control, name As String) As Control
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
-    Private Shared Sub Click(f As Form, name As String)
-        CType(Find(f, name), Button).PerformClick()
+    ' A Script window is made here: a recovery file left behind must not stop it.
+    Public Sub New()
+        DeleteRecoveryFile()
     End Sub
 
-    ' "Main (Agent)" with a Script window whose Record box is set as given, ROBBY loaded and shown.
-    Private Shared Function MainAgent(record As Boolean) As Form3Agent
+    ' "Main (Agent)" with a Script window that records, ROBBY loaded and shown.
+    Private Shared Function MainAgent() As Form3Agent
         Dim script As New ScriptForm()
-        CType(Find(script, "CheckBox1"), CheckBox).Checked = record
+        CType(Find(script, "CheckBox1"), CheckBox).Checked = True
         Dim f As New Form3Agent() With {.ScriptUI = script}
         f.Show()
         CType(Find(f, "CharsListBox"), ListBox).SelectedItem = "ROBBY.acs"
@@ -34,7 +25,7 @@ Public Class AgentWindowsTests
 
     ' The stand-in character window's text: name, [animation], balloon text.
     Private Shared Function Label(a As AgentObjects.IAgentCtlCharacterEx) As Label
-        Return CType(GetType(AgentObjects.IAgentCtlCharacterEx).GetField("_label", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(a), Label)
+        Return CType(GetType(AgentObjects.IAgentCtlCharacterEx).GetField("_label", Hidden).GetValue(a), Label)
     End Function
 
     ' Everything the character's window shows while the action runs.
@@ -52,7 +43,7 @@ Public Class AgentWindowsTests
     Public Sub PropertiesViewerShowsACharacterAndPlaysAndStopsIt()
         Using f As New PropertiesViewerAgent()
             f.Show()
-            Dim load = GetType(PropertiesViewerAgent).GetMethod("LoadCharacterProperties", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim load = GetType(PropertiesViewerAgent).GetMethod("LoadCharacterProperties", Hidden)
             Dim chars = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CHARS")
             load.Invoke(f, {Path.Combine(chars, "ROBBY.acs")})
             Assert.Equal({"Robby", "110", "140", "3", "Greet"}, {"NameTextbox", "WidthTextbox", "HeightTextbox", "AnimationCountTextbox", "AnimationCombobox"}.Select(Function(n) Find(f, n).Text))
@@ -64,10 +55,9 @@ Public Class AgentWindowsTests
             Assert.True(balloon.Font.Bold AndAlso balloon.Font.Size = 8)
             Assert.Equal(Color.FromArgb(&HE0, &HE0, &HFF).ToArgb(), balloon.BackColor.ToArgb())
 
-            Dim c = CType(GetType(PropertiesViewerAgent).GetField("Character", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), AgentObjects.IAgentCtlCharacterEx)
+            Dim c = CType(GetType(PropertiesViewerAgent).GetField("Character", Hidden).GetValue(f), AgentObjects.IAgentCtlCharacterEx)
             Click(f, "PlayAnimation")
-            Dim t = Date.Now.AddMilliseconds(500)
-            Do While Date.Now < t : Application.DoEvents() : Loop
+            Pump(Function() Label(c).Text.Contains("[Greet]"), 2000)
             Assert.True(c.Visible)
             Assert.Contains("[Greet]", Label(c).Text)
             Click(f, "Button1")
@@ -80,7 +70,7 @@ Public Class AgentWindowsTests
 
     <Fact>
     Public Sub CharacterSizeReadsAppliesAndRecordsTheActiveAgentsSize()
-        Dim f = MainAgent(True)
+        Dim f = MainAgent()
         Dim a = f.GetActiveAgent()
         f.ApplyAgentSize(150)
         Using s As New CharacterSizeAgent()
@@ -98,13 +88,15 @@ Public Class AgentWindowsTests
     End Sub
 
     <Fact>
-    Public Sub MapTextSpeaksThroughTheActiveAgentAndRecordsIt()
-        Dim f = MainAgent(True)
+    Public Sub MapTextSpeaksThroughTheActiveAgentAndRecordsItOnlyWhileRecordIsOn()
+        Dim f = MainAgent()
         Dim a = f.GetActiveAgent()
         Using m As New MapTextAgent()
             m.Show()
             Click(m, "ExampleBtn")
             Assert.Contains("Would you like to see my resume?", Shown(a, Sub() Click(m, "SpeakBtnMapText")))
+            CType(Find(f.ScriptUI, "CheckBox1"), CheckBox).Checked = False
+            Assert.Contains("resume", Shown(a, Sub() Click(m, "SpeakBtnMapText")))
         End Using
         Assert.Equal("Agent_ROBBY.Speak(""Would you like to see my \Map=""""rez-ooh-may""""=""""resume""""\?"")", ScriptLines(f).Single())
         f.Close()
@@ -112,7 +104,7 @@ Public Class AgentWindowsTests
 
     <Fact>
     Public Sub SingSingsTheSyllablesAndRecordsThem()
-        Dim f = MainAgent(True)
+        Dim f = MainAgent()
         Dim a = f.GetActiveAgent()
         Using s As New SingAgent()
             s.Show()
@@ -132,7 +124,7 @@ Public Class AgentWindowsTests
     Public Sub SpeakWaveSpeaksAWavFileAndItsLinePlaysBack()
         Dim wav = Path.Combine(Path.GetTempPath(), "AgentWindowsTests.wav")
         File.WriteAllBytes(wav, {})
-        Dim f = MainAgent(True)
+        Dim f = MainAgent()
         Dim a = f.GetActiveAgent()
         Using w As New SpeakWavAgent()
             w.Show()
@@ -143,18 +135,6 @@ Public Class AgentWindowsTests
         Dim line = ScriptLines(f).Single()
         Assert.Equal("Agent_ROBBY.Speak(""Hello, wave"", """ & wav & """)", line)
         Assert.Contains("Hello, wave", Shown(a, Sub() f.TryExecuteScriptLineWait(line)))
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub ToolsSpeakButRecordNothingWhileRecordIsOff()
-        Dim f = MainAgent(False)
-        Using m As New MapTextAgent()
-            m.Show()
-            Click(m, "ExampleBtn")
-            Assert.Contains("resume", Shown(f.GetActiveAgent(), Sub() Click(m, "SpeakBtnMapText")))
-        End Using
-        Assert.Empty(ScriptLines(f))
         f.Close()
     End Sub
 End Class

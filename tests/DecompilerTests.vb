@@ -1,23 +1,20 @@
-Imports Xunit
-Imports MicrosoftActorPropertiesViewer
-
 ' Decompiler (Form1): load an actor as the Load button does, list its actions, export every pose as PNG.
 Public Class DecompilerTests
 
     <Fact>
     Public Sub LoadListsActionsAndExportWritesPngs()
-        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "decompiler_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "decompiler_" & Guid.NewGuid().ToString("N"))).FullName
         Try
             Using f As New Form1
                 f.Show()
-                f.LoadAct(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS", "SELRIRO.act"))
+                f.LoadAct(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS", "SELRIRO.act"))
                 Dim actions = CType(f.Controls("cboActions"), ComboBox)
                 Assert.NotEmpty(actions.Items)
                 f.ExportPoses(folder, True)
-                Assert.Equal(actions.Items.Count, IO.Directory.GetFiles(folder, "*.png").Length)
+                Assert.Equal(actions.Items.Count, Directory.GetFiles(folder, "*.png").Length)
             End Using
         Finally
-            IO.Directory.Delete(folder, True)
+            Directory.Delete(folder, True)
         End Try
     End Sub
 

@@ -1,26 +1,13 @@
-Imports System.IO
-Imports System.Net
-Imports System.Reflection
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
-' About, Download Actors, Settings and MACE (Module).
+' Download Actors (A15), Settings (M3) and MACE (Module) (G9).
 Public Class ScreensTests
 
-    <Fact>
-    Public Sub AboutShowsTheAssemblyInfo()
-        Dim asm = GetType(About).Assembly
-        Using f As New About()
-            f.Show()
-            Assert.Equal(asm.GetCustomAttribute(Of AssemblyTitleAttribute)().Title, f.Controls("lblTitle").Text)
-            Assert.Equal("Version " & asm.GetName().Version.ToString(), f.Controls("lblVersion").Text)
-            Assert.Equal(If(asm.GetCustomAttribute(Of AssemblyCopyrightAttribute)()?.Copyright, ""), f.Controls("lblCopyright").Text)
-            Assert.Equal(If(asm.GetCustomAttribute(Of AssemblyDescriptionAttribute)()?.Description, ""), f.Controls("txtDescription").Text)
-        End Using
+    ' The Settings test makes the main form: a recovery file left behind must not stop it.
+    Public Sub New()
+        DeleteRecoveryFile()
     End Sub
 
     <Fact>
-    Public Sub DownloadSavesTheActorIntoActors()
+    Public Sub DownloadSavesTheActorIntoActorsAndReportsABadAddress()
         Dim port = New Random().Next(20000, 40000)
         Using listener As New HttpListener()
             listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
@@ -33,6 +20,7 @@ Public Class ScreensTests
             Dim target = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS", "ScreensTest.ACT")
             Using f As New ActDownload()
                 Assert.Equal("Saved " & target, f.DownloadActor("http://127.0.0.1:" & port & "/ScreensTest.ACT"))
+                Assert.StartsWith("Could not download the actor: ", f.DownloadActor("http://127.0.0.1:1/Missing.ACT"))
             End Using
             Assert.Equal("ACT", File.ReadAllText(target))
             File.Delete(target)
@@ -40,20 +28,13 @@ Public Class ScreensTests
     End Sub
 
     <Fact>
-    Public Sub DownloadReportsABadAddressInsteadOfThrowing()
-        Using f As New ActDownload()
-            Assert.StartsWith("Could not download the actor: ", f.DownloadActor("http://127.0.0.1:1/Missing.ACT"))
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub SettingsSaveAndColourTheToolsList()
-        Using main As New Actor_Toolkit(), f As New SettingsDialogbox() With {.MdiParent = main}
+        Using kept = KeepSettings(), main As New Actor_Toolkit(), f As New SettingsDialogbox() With {.MdiParent = main}
             f.Show()
             f.Controls("btnListBack").BackColor = Color.Navy
             f.Controls("btnListFore").BackColor = Color.Yellow
             f.SaveSettings()
-            Dim tools = main.Controls.Find("lstTools", True)(0)
+            Dim tools = Find(main, "lstTools")
             Assert.Equal({Color.Navy, Color.Yellow}, {tools.BackColor, tools.ForeColor})
             Using again As New SettingsDialogbox()
                 again.Show()

@@ -1,36 +1,8 @@
-Imports System.Configuration
-Imports System.IO
-Imports System.Reflection
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
 ' Scripts (.ats) in the started program: command line, New/Open/Save, Play, Stop, Record, Find and Replace, autosave,
 ' MSH, the Background/Screen Effects/Sound Effects tool windows; then the rules of the script language.
 Public Class ScriptTests
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private Shared ReadOnly Asm As Assembly = GetType(Actor_Toolkit).Assembly
-    Private Shared ReadOnly RecoveryFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SELNENEX", "Recovery", "scriptform_autosave.txt")
     Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ScriptTests_" & Guid.NewGuid().ToString("N"))).FullName
 
-    ' The program's main form (My.Forms.Actor_Toolkit) as the start shows it.
-    Private Shared Function Start() As Actor_Toolkit
-        File.Delete(RecoveryFile)
-        Dim forms = Asm.GetType("MicrosoftActorPropertiesViewer.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim main = CType(forms.GetType().GetProperty("Actor_Toolkit").GetValue(forms), Actor_Toolkit)
-        main.Show()
-        Return main
-    End Function
-    Private Shared Sub Quit(main As Actor_Toolkit)
-        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is StartupWindow OrElse TypeOf x Is BackgroundWindow).ToArray()
-            f.Close()
-        Next
-        main.Close()
-        File.Delete(RecoveryFile)
-    End Sub
-
-    Private Shared Function Find(root As Control, name As String) As Control
-        Return root.Controls.Find(name, True)(0)
-    End Function
     Private Shared Function Box(main As Actor_Toolkit) As TextBox
         Return CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "TextBox1"), TextBox)
     End Function
@@ -40,46 +12,6 @@ Public Class ScriptTests
     Private Shared Function Runner(main As Actor_Toolkit) As ScriptRunner
         Return CType(GetType(Actor_Toolkit).GetField("_runner", Hidden).GetValue(main), ScriptRunner)
     End Function
-    Private Shared Sub Raise(c As Control, handler As String, e As EventArgs)
-        GetType(Control).GetMethod(handler, Hidden).Invoke(c, {e})
-    End Sub
-    Private Shared Function Item(items As ToolStripItemCollection, name As String) As ToolStripItem
-        For Each i In items.OfType(Of ToolStripMenuItem)()
-            Dim found = If(i.Name = name, i, Item(i.DropDownItems, name))
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
-    Private Shared Sub Menu(main As Actor_Toolkit, name As String)
-        Item(CType(main.Controls("MenuStrip"), MenuStrip).Items, name).PerformClick()
-    End Sub
-    Private Shared Sub Tool(main As Actor_Toolkit, name As String)
-        CType(main.Controls("ToolStrip"), ToolStrip).Items(name).PerformClick()
-    End Sub
-    Private Shared Sub OpenTool(main As Actor_Toolkit, entry As String)
-        CType(main.Controls("lstTools"), ListBox).SelectedItem = entry
-        Raise(main.Controls("lstTools"), "OnDoubleClick", EventArgs.Empty)
-    End Sub
-    ' Pumps the program's messages until done() or the time is up.
-    Private Shared Sub Pump(done As Func(Of Boolean), Optional ms As Integer = 20000)
-        Dim t = Environment.TickCount
-        While Not done() AndAlso Environment.TickCount - t < ms
-            Application.DoEvents() : Threading.Thread.Sleep(10)
-        End While
-    End Sub
-    ' Types the file into the next (Mono) file dialog and presses Open/Save.
-    Private Shared Sub Answer(file As String)
-        Dim h As EventHandler = Nothing
-        h = Sub(s, e)
-                Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
-                If dlg Is Nothing Then Return
-                RemoveHandler Application.Idle, h
-                Dim owner = dlg.GetType().GetField("owner", Hidden).GetValue(dlg)
-                CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(owner), Control).Text = file
-                CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(owner), Button).PerformClick()
-            End Sub
-        AddHandler Application.Idle, h
-    End Sub
     Private Shared Function Script(ParamArray lines As String()) As String
         Return String.Join(Environment.NewLine, lines)
     End Function
@@ -92,6 +24,7 @@ Public Class ScriptTests
                       File.WriteAllText(ats, "SELNENEX.FileWrite(""" & Path.Combine(home, name & ".txt") & """, ""played"")")
                       Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MicrosoftActorPropertiesViewer.exe") & """ " & args & " """ & ats & """") With {.UseShellExecute = False}
                       psi.EnvironmentVariables("HOME") = Directory.CreateDirectory(Path.Combine(home, name)).FullName
+                      psi.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
                       Return Process.Start(psi)
                   End Function
         Dim play = run("", "play"), edit = run("/edit", "edit")
@@ -112,6 +45,7 @@ Public Class ScriptTests
     Public Sub NewOpenSaveAndSaveAsWriteAndReadTheScript()
         Dim a = Path.Combine(Dir, "s1a.ats"), b = Path.Combine(Dir, "s1b.ats"), c = Path.Combine(Dir, "s1c.ats")
         File.WriteAllText(a, "Actor_TMAFE.Form.ID = 1")
+        Dim kept = KeepSettings()   ' the recent files
         Dim main = Start()
         Try
             Answer(a) : Menu(main, "LoadToolStripMenuItem")
@@ -124,12 +58,13 @@ Public Class ScriptTests
             Box(main).Clear()
             Menu(main, "NewToolStripMenuItem")   ' an empty script is not asked about; the new one has no file
             Box(main).Text = "Prop_STAR.ShowActor()"
-            Answer(c) : Tool(main, "ToolStripButton6")
+            Answer(c) : Menu(main, "ToolStripButton6")
             Assert.Equal("Prop_STAR.ShowActor()", File.ReadAllText(c))
-            Answer(b) : Tool(main, "ToolStripButton5")
+            Answer(b) : Menu(main, "ToolStripButton5")
             Assert.Equal(File.ReadAllText(b), Box(main).Text)
         Finally
             Quit(main)
+            kept.Dispose()
             File.Delete(a) : File.Delete(b) : File.Delete(c)
         End Try
     End Sub
@@ -173,7 +108,7 @@ Public Class ScriptTests
             Dim slot = Runner(main).Stage.Resolve("SELRIRO"), robby = Form3Agent.Instance.GetActiveAgent()
             Menu(main, "StopScriptToolStripMenuItem")
             Assert.Equal({False, False, True}, {Runner(main).IsPlayingBack, slot.Visible, robby.Visible})
-            Tool(main, "ToolStripButton8")
+            Menu(main, "ToolStripButton8")
             Pump(Function() Not robby.Visible, 2000)
             Assert.Equal({False, False}, {robby.Visible, Runner(main).Stage.IsAliasBound("SELRIRO")})
         Finally
@@ -207,7 +142,7 @@ Public Class ScriptTests
         Dim main = Start()
         Try
             Box(main).Text = "Agent_A.Show() Agent_B.Show() Agent_C.Show()"
-            Tool(main, "ToolStripButton7")
+            Menu(main, "ToolStripButton7")
             Dim f = main.MdiChildren.OfType(Of FindReplaceForm)().Single()
             Find(f, "txtFind").Text = "agent_"
             Find(f, "txtReplace").Text = "X_"
@@ -237,8 +172,11 @@ Public Class ScriptTests
             Assert.Equal({False, True}, {sf.IsDisposed, sf.WindowState = FormWindowState.Minimized})
             Assert.Equal("Agent_GENIE.Hide()", File.ReadAllText(RecoveryFile))
             Box(main).Clear()
-            ScriptForm.OpenRecoveryFolder()
+            Dim welcome As New StartupWindow()
+            welcome.Show(main)
+            Raise(Find(welcome, "PictureBox6"), "OnDoubleClick")   ' Autorecover
             Assert.Equal("Agent_GENIE.Hide()", Box(main).Text)
+            Assert.True(welcome.IsDisposed)
         Finally
             Quit(main)
         End Try

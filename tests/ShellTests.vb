@@ -1,56 +1,8 @@
-Imports System.IO
-Imports System.Reflection
-Imports MicrosoftActorPropertiesViewer
-Imports Xunit
-
-' The shell of the started program: welcome tiles, tools list, Window/View/Edit/Help menus, About, ReadMe, Exit, Modules.
+' The shell of the started program: tools list (P4), Window/View (P5), Edit (P6), About (P7), ReadMe (P8), Exit (P9), links (P10), Modules (M1).
 Public Class ShellTests
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private Shared ReadOnly RecoveryFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SELNENEX", "Recovery", "scriptform_autosave.txt")
-
-    Private Shared Function Start() As Actor_Toolkit
-        File.Delete(RecoveryFile)
-        Dim main As New Actor_Toolkit()
-        main.Show()
-        Return main
-    End Function
-    Private Shared Sub Quit(main As Actor_Toolkit)
-        Application.OpenForms.OfType(Of StartupWindow)().SingleOrDefault()?.Close()
-        main.Close()
-        File.Delete(RecoveryFile)
-    End Sub
-    Private Shared Function Find(root As Control, name As String) As Control
-        Return root.Controls.Find(name, True)(0)
-    End Function
-    Private Shared Sub Raise(c As Control, handler As String, Optional e As EventArgs = Nothing)
-        GetType(Control).GetMethod(handler, Hidden).Invoke(c, {If(e, EventArgs.Empty)})
-    End Sub
-    Private Shared Sub Menu(main As Actor_Toolkit, name As String)
-        CType(main.GetType().GetField("_" & name, Hidden).GetValue(main), ToolStripItem).PerformClick()
-    End Sub
-    Private Shared Sub OpenTool(main As Actor_Toolkit, entry As String, Optional viaEnter As Boolean = False)
-        Dim tools = CType(main.Controls("lstTools"), ListBox)
-        tools.SelectedItem = entry
-        If viaEnter Then Raise(tools, "OnKeyDown", New KeyEventArgs(Keys.Enter)) Else Raise(tools, "OnDoubleClick")
-    End Sub
-
-    <Fact>
-    Public Sub WelcomeAutorecoverFillsTheScriptAndNewOnlyCloses()
-        Dim main = Start()
-        Try
-            File.WriteAllText(RecoveryFile, "Agent_GENIE.Show()")
-            Dim w As New StartupWindow()
-            w.Show(main)
-            Raise(Find(w, "PictureBox6"), "OnDoubleClick")
-            Assert.True(w.IsDisposed)
-            Assert.Equal("Agent_GENIE.Show()", Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "TextBox1").Text)
-            w = New StartupWindow()
-            w.Show(main)
-            Raise(Find(w, "PictureBox2"), "OnDoubleClick")
-            Assert.True(w.IsDisposed)
-        Finally
-            Quit(main)
-        End Try
+    ' Some tests make the main form without Start: a recovery file left behind must not stop them.
+    Public Sub New()
+        DeleteRecoveryFile()
     End Sub
 
     <Fact>
@@ -168,9 +120,14 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub HelpAboutAndToolbarReadMeOpenTheirWindows()
+    Public Sub HelpAboutShowsTheAssemblyInfoAndToolbarReadMeOpens()
         Using main As New Actor_Toolkit()
             Menu(main, "AboutToolStripMenuItem")
+            Dim about = Application.OpenForms.OfType(Of About)().Single(), asm = GetType(About).Assembly
+            Assert.Equal(asm.GetCustomAttribute(Of AssemblyTitleAttribute)().Title, about.Controls("lblTitle").Text)
+            Assert.Equal("Version " & asm.GetName().Version.ToString(), about.Controls("lblVersion").Text)
+            Assert.Equal(If(asm.GetCustomAttribute(Of AssemblyCopyrightAttribute)()?.Copyright, ""), about.Controls("lblCopyright").Text)
+            Assert.Equal(If(asm.GetCustomAttribute(Of AssemblyDescriptionAttribute)()?.Description, ""), about.Controls("txtDescription").Text)
             Menu(main, "ToolStripButton9")
             Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) TypeOf f Is About OrElse TypeOf f Is ReadMe).ToArray()
             Assert.Equal(2, shown.Length)
@@ -197,6 +154,6 @@ Public Class ShellTests
         Assert.True(kids.All(Function(c) c.IsDisposed))
         Assert.False(CType(agent, AgentObjects.Agent).Connected)
         Application.OpenForms.OfType(Of StartupWindow)().SingleOrDefault()?.Close()
-        File.Delete(RecoveryFile)
+        DeleteRecoveryFile()
     End Sub
 End Class

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports FrontierTipService
-Imports Xunit
-
 ' Library 001: tip file parser (L1), TipService (L2), FrontierTip (L3).
 Public Class TipServiceTests
     Implements IDisposable
