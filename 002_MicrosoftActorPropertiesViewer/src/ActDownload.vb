@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Downloads an actor file from an address into the ACTORS folder beside the exe, where the
 ''' actor windows and the Change assistant list find it.

@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' "Main (Agent)": loads Microsoft Agent characters from CHARS (or any file), acts on the active one,
 ''' records its Agent_&lt;Name&gt; lines while Record is on, and runs Agent_ script lines.

@@ -1,4 +1,3 @@
-
 ' Stand-in for the Microsoft Agent server's character object (IAgentCtlCharacterEx), a class here.
 ' A character file is plain text: first line "[AgentCharacter]", then Key=Value lines naming the
 ' properties below (Name, Description, ExtraData, GUID, TTSModeID, Version, OriginalWidth,
