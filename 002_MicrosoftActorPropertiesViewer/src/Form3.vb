@@ -392,7 +392,7 @@ Public Class Form3
     ''' Doubles embedded quotes and drops line breaks without a space. For example, He said "hi"
     ''' becomes "He said ""hi""", and a CRLF b becomes "ab". s must not be Nothing.
     ''' </summary>
-    Private Shared Function Quote(s As String) As String
+    Friend Shared Function Quote(s As String) As String
         Dim t As String = s.Replace("""", """""")
         t = t.Replace(vbCrLf, "").Replace(vbLf, "").Replace(vbCr, "")
         Return """" & t & """"

@@ -8,7 +8,6 @@ Public Class Form3Agent
     Private Shared ReadOnly RxAgentLine As New Regex(
         "^\s*(?:Agent_)?(?<a>\w+)\.(?<m>\w+)\s*(?:\((?<args>.*)\)|=(?<args>.*))\s*$",
         RegexOptions.IgnoreCase Or RegexOptions.CultureInvariant)
-    Private Shared ReadOnly RxArg As New Regex("""(?:[^""]|"""")*""|[^,]+")
 
     Private Shared _instance As Form3Agent
     Private ReadOnly _agent As New AgentObjects.Agent() With {.Connected = True}
@@ -105,13 +104,6 @@ Public Class Form3Agent
         AppendAgentLineToScript(MakeAgentLine(command))
     End Sub
 
-    ''' <summary>
-    ''' Doubles embedded quotes and drops line breaks, as Form3 quotes its Speak text.
-    ''' </summary>
-    Private Shared Function Quote(s As String) As String
-        Return """" & s.Replace("""", """""").Replace(vbCrLf, "").Replace(vbLf, "").Replace(vbCr, "") & """"
-    End Function
-
     Public Function GetAgentCurrentSizePercent() As Integer
         Dim a = GetActiveAgent()
         If a Is Nothing Then Return 100
@@ -149,7 +141,7 @@ Public Class Form3Agent
         If id = "" Then Return False
 
         Dim a = _agent.Characters(id)
-        Dim p = RxArg.Matches(m.Groups("args").Value).Cast(Of Match)().Select(Function(x) Unquote(x.Value)).ToList()
+        Dim p = ScriptParser.ParseArgs(m.Groups("args").Value).Select(AddressOf ScriptParser.Unquote).ToList()
         Dim req As Object = Nothing
         Select Case verb
             Case "show" : req = a.Show()
@@ -162,12 +154,6 @@ Public Class Form3Agent
         End Select
         WaitForAgentRequestPublic(req)
         Return True
-    End Function
-
-    Private Shared Function Unquote(s As String) As String
-        Dim t = s.Trim()
-        If t.Length >= 2 AndAlso t.StartsWith("""") AndAlso t.EndsWith("""") Then Return t.Substring(1, t.Length - 2).Replace("""""", """")
-        Return t
     End Function
 
     Public Sub HideAllAgentsNoRecord()
@@ -253,7 +239,7 @@ Public Class Form3Agent
             If AnimationComboBox.SelectedItem Is Nothing Then Throw New Exception("Select an animation first.")
             Dim animation As String = CStr(AnimationComboBox.SelectedItem)
             a.Play(animation)
-            Record("Play(" & Quote(animation) & ")")
+            Record("Play(" & Form3.Quote(animation) & ")")
         Catch ex As Exception
             MessageBox.Show(Me, "Could not play animation:" & Environment.NewLine & ex.Message)
         End Try
@@ -264,7 +250,7 @@ Public Class Form3Agent
             Dim a = GetActiveAgentOrThrow()
             If String.IsNullOrEmpty(TextBox2.Text) Then Throw New Exception("Type the text to speak first.")
             a.Speak(TextBox2.Text, Nothing)
-            Record("Speak(" & Quote(TextBox2.Text) & ")")
+            Record("Speak(" & Form3.Quote(TextBox2.Text) & ")")
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message)
         End Try

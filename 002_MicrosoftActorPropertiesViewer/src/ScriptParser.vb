@@ -99,7 +99,7 @@ Public Class ScriptParser
     ''' Commas inside double quotes do not split, and quotes are kept for Unquote. For example,
     ''' "a, b", 3000 gives two items: "a, b" and 3000. A trailing empty item is dropped.
     ''' </summary>
-    Private Function ParseArgs(argBlob As String) As List(Of String)
+    Friend Shared Function ParseArgs(argBlob As String) As List(Of String)
         Dim items As New List(Of String)()
         Dim cur As String = "", inStr As Boolean = False
         For i = 0 To argBlob.Length - 1
@@ -114,7 +114,7 @@ Public Class ScriptParser
         Return items
     End Function
 
-    Private Function Unquote(s As String) As String
+    Friend Shared Function Unquote(s As String) As String
         Dim t = s.Trim()
         If t.Length >= 2 AndAlso t.StartsWith("""") AndAlso t.EndsWith("""") Then
             ' Outer quotes are removed and doubled quotes collapse to one, so "say ""hi"""
