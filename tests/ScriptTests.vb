@@ -265,4 +265,24 @@ Public Class ScriptTests
         End Using
         Assert.False(r.IsPlayingBack)
     End Sub
+
+    ' A wait ends when its action is done; a line failing after it, or a second Play, ends the run instead of leaving it playing.
+    <Fact>
+    Public Sub AFailureAfterAWaitOrASecondPlayEndsTheRun()
+        Dim out = Path.Combine(Dir, "s9.txt")
+        Dim stage As New ActorStage(), r As New ScriptRunner()
+        Try
+            r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.Speak(""Hi"", 200)", "Actor_Bob.ShowActor()"))
+            Assert.True(r.IsPlayingBack)
+            Dim failure = Record.Exception(Sub() Pump(Function() Not r.IsPlayingBack))
+            Assert.Equal({"Alias 'Bob' is not bound to a slot (missing Actor_Bob.Form.ID = N).", "False"}, {failure?.Message, r.IsPlayingBack.ToString()})
+            r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "SELNENEX.FileWrite(""" & out & """, ""first"")"))
+            r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()"))
+            Pump(Function() Not r.IsPlayingBack)
+            Pump(Function() File.Exists(out), 2500)
+            Assert.Equal({False, True}, {File.Exists(out), stage.Resolve("TMAFE").Visible})
+        Finally
+            r.Stop()
+        End Try
+    End Sub
 End Class

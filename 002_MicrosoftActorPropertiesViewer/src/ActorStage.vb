@@ -300,8 +300,9 @@ Public Class ActorStage
             Catch
             End Try
 
-            ' Wipe slot state (this also clears ActorControl source through AliasName setter)
+            ' Wipe slot state and the ActorControl source, so a new alias bound here loads its own actor
             f.AliasName = ""
+            f.ActorControl.SourceFile = ""
 
             Try
                 f.Hide()

@@ -94,14 +94,7 @@ Public Class ScriptEngine
         ' start a clean stage  hide all  
         _stage.HideAllNoRecord()
 
-        Try
-            ContinueRun()
-        Catch
-            IsPlaying = False
-            _waiting = False
-            ClearWaitHandlers()
-            Throw
-        End Try
+        ContinueRun()
 
 
     End Sub
@@ -125,11 +118,19 @@ Public Class ScriptEngine
         If Not IsPlaying Then Return
         If _waiting Then Return
 
-        While _queue.Count > 0
-            Dim cmd As ScriptCommand = _queue.Dequeue()
-            Dim completed As Boolean = cmd.Start(_stage, Me)
-            If Not completed Then Return
-        End While
+        ' A failing line ends the run, also when it comes after a wait.
+        Try
+            While _queue.Count > 0
+                Dim cmd As ScriptCommand = _queue.Dequeue()
+                Dim completed As Boolean = cmd.Start(_stage, Me)
+                If Not completed Then Return
+            End While
+        Catch
+            IsPlaying = False
+            _waiting = False
+            ClearWaitHandlers()
+            Throw
+        End Try
 
         IsPlaying = False
 

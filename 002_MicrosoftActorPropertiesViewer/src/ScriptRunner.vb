@@ -128,7 +128,9 @@ Public Class ScriptRunner
                 End If
             Next
 
-            ' One engine plays screen, agent and actor commands in script order.
+            ' One engine plays screen, agent and actor commands in script order. A run still
+            ' playing is stopped first.
+            If _engine IsNot Nothing Then _engine.Stop()
             _engine = New ScriptEngine(stage)
             _engine.Load(allCommands)
             _engine.Play()
