@@ -1,4 +1,4 @@
-' "TTS Engines" and "Table Generator        1" (Agent tools, AgentObjects stand-in).
+' "TTS Engines" and "Table Generator        1" (Agent tools, AgentObjects stand-in); a script module's output, "Decompiler (Module)".
 Public Class AgentToolsTests
 
     <Fact>
@@ -29,5 +29,39 @@ Public Class AgentToolsTests
             Click(Find(f, "PictureBox2"))
             Assert.Equal(table, Clipboard.GetText())
         End Using
+    End Sub
+
+    ' A .vbs module's SPEAK lines (cscript is not here) become Speak lines of the active agent in the script.
+    <Fact>
+    Public Sub ModuleSpeakOutputBecomesScriptLinesOfTheActiveAgent()
+        Dim main = Start()
+        Try
+            Form3Agent.Instance.TryExecuteScriptLineWait("ROBBY.SetSize(100)")
+            Dim handle = GetType(ModuleList).GetMethod("HandleModuleOutput", Hidden)
+            For Each line In {"SPEAK ""Say """"hi"""" there""", "speak plain words"}
+                handle.Invoke(New ModuleList() With {.MdiParent = main}, {line})
+            Next
+            Dim script = CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "TextBox1"), TextBox)
+            Assert.Equal({"Agent_ROBBY.Speak(""Say """"hi"""" there"")", "Agent_ROBBY.Speak(""plain words"")"}, script.Lines.Where(Function(l) l <> "").ToArray())
+        Finally
+            Quit(main)
+        End Try
+    End Sub
+
+    ' With the decompiler beside the program it is started at once: no question, nothing downloaded or written.
+    <Fact>
+    Public Sub DecompilerModuleStartsTheInstalledProgram()
+        Dim root = Path.Combine(Application.StartupPath, "MODULES"), made = Not Directory.Exists(root)
+        Dim folder = Directory.CreateDirectory(Path.Combine(root, "MSAgentDecompile")).FullName
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "updatechecker.exe"), Path.Combine(folder, "DecompileMSAgent.exe"), True)
+        Try
+            Using main As New Actor_Toolkit()
+                main.LaunchDecompilerModule()
+            End Using
+            Assert.Equal({"DecompileMSAgent.exe"}, Directory.GetFiles(folder).Select(AddressOf Path.GetFileName).ToArray())
+        Finally
+            Directory.Delete(folder, True)
+            If made Then Directory.Delete(root)
+        End Try
     End Sub
 End Class

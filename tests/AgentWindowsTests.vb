@@ -102,6 +102,37 @@ Public Class AgentWindowsTests
         f.Close()
     End Sub
 
+    ' Quotes inside the tag are doubled for the character, and again in the script line.
+    <Fact>
+    Public Sub MapTextKeepsQuotesInTheBalloonAndItsLinePlaysBack()
+        Dim f = MainAgent()
+        Dim a = f.GetActiveAgent()
+        Using m As New MapTextAgent()
+            m.Show()
+            Find(m, "BeforeTextbox").Text = "Say "
+            Find(m, "SpokenTextbox").Text = "tom-AY-toe"
+            Find(m, "BalloonTextbox").Text = "tomato ""red"""
+            Assert.Contains("Say tomato ""red""", Shown(a, Sub() Click(m, "SpeakBtnMapText")))
+        End Using
+        Dim line = ScriptLines(f).Single()
+        Assert.Equal("Agent_ROBBY.Speak(""Say \Map=""""tom-AY-toe""""=""""tomato """"""""red""""""""""""\"")", line)
+        Assert.Contains("Say tomato ""red""", Shown(a, Sub() f.TryExecuteScriptLineWait(line)))
+        f.Close()
+    End Sub
+
+    ' The window holds the size to 100..500 percent and gives the agent that size.
+    <Fact>
+    Public Sub CharacterSizeClampsTheAgentsSizeToItsRange()
+        Dim f = MainAgent()
+        f.ApplyAgentSize(600)
+        Using s As New CharacterSizeAgent()
+            s.Show()
+            Assert.Equal(500D, CType(Find(s, "NumericUpDown1"), NumericUpDown).Value)
+            Assert.Equal(700, f.GetActiveAgent().Height)
+        End Using
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub SingSingsTheSyllablesAndRecordsThem()
         Dim f = MainAgent()

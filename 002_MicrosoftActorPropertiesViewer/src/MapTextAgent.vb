@@ -60,8 +60,8 @@ Public Class MapTextAgent
             Dim after As String = AfterTextbox.Text
 
             ' The Agent \Map tag speaks the first quoted text and shows the second in the balloon;
-            ' this unescaped form goes straight to the character.
-            Dim speakText As String = before & "\Map=""" & spoken & """=""" & balloon & """\" & after
+            ' quotes inside them are doubled, and this form goes straight to the character.
+            Dim speakText As String = before & "\Map=""" & EscapeQuotes(spoken) & """=""" & EscapeQuotes(balloon) & """\" & after
             ' Quotes, the tag's own too, are doubled only for the script copy, because it sits inside
             ' a Speak("...") string literal; say "hi" becomes say ""hi"".
             Dim scriptedSpokenText As String = EscapeQuotes(speakText)

@@ -124,7 +124,7 @@ Public Class SpeakWavAgent
     ''' behind.
     ''' </summary>
     Private Function DownloadYouTubeAsWav(url As String) As String
-        Dim basePath As String = IO.Path.Combine(Application.StartupPath, "Modules\yt-dlp")
+        Dim basePath As String = IO.Path.Combine(Application.StartupPath, "MODULES\yt-dlp")
         Dim ytdlpPath As String = IO.Path.Combine(basePath, "yt-dlp.exe")
         If Not IO.File.Exists(ytdlpPath) Then
             Throw New IO.FileNotFoundException("yt-dlp.exe was not found here: " & ytdlpPath)
@@ -178,7 +178,7 @@ Public Class SpeakWavAgent
         Try
             Dim licensePath As String = IO.Path.Combine(
                 Application.StartupPath,
-                "Modules\yt-dlp\LICENSE.txt"
+                "MODULES\yt-dlp\LICENSE.txt"
             )
             If Not IO.File.Exists(licensePath) Then
                 MessageBox.Show(Me, "LICENSE.txt not found.")
