@@ -36,8 +36,9 @@ Public Class ActorToolsTests
             Click(Find(f, "btnShow"))
             Dim slot = f.Stage.Resolve("TMAFE")
             Assert.Equal({"Tmafe", "actionUnknown (1)"}, {slot.ActorControl.CharacterName, Find(f, "ActionComboBox").Text})
+            Assert.Equal(Find(f, "Panel1").PointToScreen(Point.Empty), slot.Location)   ' on the panel, also on a scaled form
             Click(Find(f, "BtnPlay"))
-            Find(f, "TextBox2").Text = "Hi there"
+            Find(f, "TextBox2").Text = "Hi ""there""" & vbCrLf & "!"
             Click(Find(f, "FrontierCircleButtonControl1"))
             Click(Find(f, "FrontierCircleButtonControl2"))
             Assert.Equal(31, Finished(slot.ActorControl, Sub() Click(Find(f, "btnHide"))))
@@ -45,15 +46,19 @@ Public Class ActorToolsTests
             CType(Find(f, "PropComboBox"), ComboBox).SelectedItem = "STAR"
             Click(Find(f, "btnShowProp"))
             Assert.Equal("Star", f.Stage.Resolve("Prop_STAR").ActorControl.CharacterName)
-            Assert.Equal({"Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "Actor_TMAFE.PlayAction(1)", "Actor_TMAFE.Speak(""Hi there"")",
+            Assert.Equal({"Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "Actor_TMAFE.PlayAction(1)", "Actor_TMAFE.Speak(""Hi """"there""""!"")",
                           "Actor_TMAFE.HideActor()", "Prop_STAR.Form.ID = 2", "Prop_STAR.ShowActor()"},
                          CType(Find(script, "TextBox1"), TextBox).Lines.Where(Function(l) l <> "").ToArray())
 
-            ' What's This? from the right-click menu of the control that was right-clicked.
-            Dim combo = Find(f, "ComboBoxActors")
-            Raise(combo, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-            combo.ContextMenuStrip.Items("miWhatsThis").PerformClick()
-            Assert.Equal("Actor selector", CloseTip())
+            ' What's This? from the right-click menu of the control that was right-clicked; the tip points at its centre.
+            For Each tip In {({"ComboBoxActors", "Actor selector"}), ({"PropComboBox", "Prop selector"})}
+                Dim combo = Find(f, tip(0))
+                Raise(combo, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                combo.ContextMenuStrip.Items("miWhatsThis").PerformClick()
+                Dim target = GetType(TipPopupWindow).GetField("_targetScreenPoint", Hidden).GetValue(Application.OpenForms.OfType(Of TipPopupWindow)().Last())
+                Assert.Equal(combo.PointToScreen(New Point(combo.Width \ 2, combo.Height \ 2)), CType(target, Point))
+                Assert.Equal(tip(1), CloseTip())
+            Next
         Finally
             Quit(main)
         End Try
@@ -174,8 +179,11 @@ Public Class ActorToolsTests
         Dim main = Start()
         Try
             Dim bar = CType(main.Controls("ToolStrip"), ToolStrip)
-            Assert.IsType(Of Form3)(main.ActiveMdiChild)
-            bar.Items("ToolStripButton2").PerformClick()   ' Main (Actor)'s own actor control has no file: nothing to play
+            Dim f = CType(main.ActiveMdiChild, Form3)
+            bar.Items("ToolStripButton2").PerformClick()   ' no actor shown in Main (Actor) yet: nothing to stop
+            CType(Find(f, "ComboBoxActors"), ComboBox).SelectedItem = "TMAFE"
+            Click(Find(f, "btnShow"))
+            Assert.Equal(1, Finished(f.GetCurrentActorControl(), Sub() bar.Items("ToolStripButton2").PerformClick()))   ' Main (Actor)'s shown actor
             main.OpenChildForm(Of Form2)()
             Dim actor = CType(Find(main.ActiveMdiChild, "FrontierActorControl1"), FrontierActorControl)
             actor.SourceFile = Path.Combine(Actors, "TMAFE.act")
@@ -224,14 +232,17 @@ Public Class ActorToolsTests
 
     <Fact>
     Public Sub ChangeAssistantPicksAnotherActorAndResetAssistantBringsSelririoBack()
-        Dim kept = KeepSettings()
+        Dim kept = KeepSettings(), zed = Path.Combine(Actors, "ZED.ACT")
+        File.WriteAllLines(zed, {"Name=Zed", "Actions=1"})
         Dim main = Start()
         Try
             Click(Find(main, "FrontierActorControl1"))
             Click(Find(main, "FrontierOfficeButtonControl4"))   ' Change assistant...
             Dim pick = Application.OpenForms.OfType(Of PickMeForm)().Single()
             Assert.Equal("Selriro", Find(pick, "FrontierLabelControl1").Text)
-            Click(Find(pick, "BackBtn"))   ' from the first actor back to the last
+            Click(Find(pick, "BackBtn"))   ' from the first actor back to the last, an upper-case .ACT
+            Assert.Equal("Zed", Find(pick, "FrontierLabelControl1").Text)
+            Click(Find(pick, "BackBtn"))
             Assert.Equal("Tmafe", Find(pick, "FrontierLabelControl1").Text)
             Click(Find(pick, "FrontierCircleButtonControl1"))   ' Pick Me!
             Dim guide = CType(Find(main, "FrontierActorControl1"), FrontierActorControl)
@@ -242,6 +253,86 @@ Public Class ActorToolsTests
         Finally
             Quit(main)
             kept.Dispose()
+            File.Delete(zed)
+        End Try
+    End Sub
+
+    ' Actions are named from defaultactions.h beside the actor: the first name of an id wins; hex values are skipped.
+    <Fact>
+    Public Sub PropertiesViewerNamesActionsFromDefaultActionsBesideTheActor()
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ActorToolsNames")).FullName
+        File.WriteAllLines(Path.Combine(dir, "Z.act"), {"Name=Zed", "Actions=16,4,3"})
+        File.WriteAllLines(Path.Combine(dir, "defaultactions.h"), {"#define WAVE 3", "#define BOW ((UINT)4) // bow", "#define ALSO 3", "#define HEXED 0x10"})
+        Using f As New Form2()
+            f.Show()
+            Answer(Path.Combine(dir, "Z.act"))
+            Click(Find(f, "btnOpen"))
+            Assert.Equal({"WAVE (3)", "BOW (4)", "actionUnknown (16)"}, CType(Find(f, "ActionComboBox"), ComboBox).Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray())
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' Script lines of the Background and Screen Effects tools: an image goes first; a tint without a positive time has none.
+    <Fact>
+    Public Sub BackgroundAndScreenEffectsBuildTheirScriptLines()
+        Dim png = Path.Combine(Path.GetTempPath(), "ActorToolsBg.png")
+        Using b As New Bitmap(4, 4)
+            b.Save(png, Imaging.ImageFormat.Png)
+        End Using
+        Dim main = Start()
+        Try
+            Dim box = CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "TextBox1"), TextBox)
+            box.Text = "Actor_TMAFE.Form.ID = 1" & vbCrLf
+            OpenTool(main, "Background")
+            Dim bg = main.MdiChildren.OfType(Of Background)().Single()
+            Find(bg, "ImagePathTextbox").Text = png
+            Assert.NotNull(CType(Find(bg, "PictureBox1"), PictureBox).Image)
+            CType(Find(bg, "AddToBeginningBtn"), Button).PerformClick()
+            OpenTool(main, "Screen Effects")
+            Dim fx = main.MdiChildren.OfType(Of ScreenEffects)().Single()
+            Find(fx, "msBox").Text = "-5"
+            CType(Find(fx, "AddToScriptBtn"), Button).PerformClick()
+            Assert.Equal({"Background.Image(""" & png & """)", "Actor_TMAFE.Form.ID = 1", "ScreenEffect.Tint(""Red"", 120)", ""}, box.Lines)
+        Finally
+            Quit(main)
+            File.Delete(png)
+        End Try
+    End Sub
+
+    ' A slot bound to another alias (after Clear Stage, or taken over by a script line) loads the new alias's actor.
+    <Fact>
+    Public Sub ASlotBoundToANewAliasShowsTheNewActor()
+        Dim stage As New ActorStage()
+        Dim bind = Function(a As String)
+                       stage.BindAlias(a, 1)
+                       stage.EnsureActorLoaded(a)
+                       Return stage.GetSlot(1).ActorControl.CharacterName
+                   End Function
+        bind("SELRIRO")
+        stage.ResetAllNoRecord()
+        Assert.Equal("Tmafe", bind("TMAFE"))
+        Assert.Equal("Selriro", bind("Actor_SELRIRO"))
+        Assert.False(stage.IsAliasBound("TMAFE"))
+        Assert.Equal("Selriro", bind("selriro"))   ' the same alias keeps its actor
+    End Sub
+
+    ' The notice the main window shows 3 s after start: at (190, 1) of its client area for 2.2 s, kept inside the area; a click closes it.
+    <Fact>
+    Public Sub PropertiesViewerNoticeShowsInsideTheMainWindowAndClosesOnClick()
+        Dim main = Start()
+        Try
+            Dim client = main.Controls.OfType(Of MdiClient)().Single()
+            GetType(Timer).GetMethod("OnTick", Hidden).Invoke(GetType(Actor_Toolkit).GetField("_RgnwndTimer", Hidden).GetValue(main), {EventArgs.Empty})
+            Dim note = Application.OpenForms.OfType(Of RgnwndPropViewNoti)().Last()
+            Assert.Equal({client.PointToScreen(New Point(190, 1)).ToString(), "2200"}, {note.Location.ToString(), note.DurationMs.ToString()})
+            Raise(note, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.True(note.IsDisposed)
+            Using far As New RgnwndPropViewNoti()
+                far.ShowInMdiParent(main, New Point(99999, -7), 10)
+                Assert.Equal({client.PointToScreen(New Point(client.ClientSize.Width - far.Width, 0)).ToString(), "50"}, {far.Location.ToString(), far.DurationMs.ToString()})
+            End Using
+        Finally
+            Quit(main)
         End Try
     End Sub
 End Class

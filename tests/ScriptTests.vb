@@ -116,13 +116,14 @@ Public Class ScriptTests
         End Try
     End Sub
 
-    ' Main (Actor) and Main (Agent) recording have their own tests; here a slot window's drop and Hide, not while a script plays.
+    ' Main (Actor) and Main (Agent) recording have their own tests; here a slot window's drop and Hide, not while a script plays,
+    ' kept apart from a line typed without its line break.
     <Fact>
     Public Sub SlotWindowsRecordOnlyWhileNoScriptPlays()
         Dim main = Start()
         Try
             CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "CheckBox1"), CheckBox).Checked = True
-            Box(main).Text = Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "")
+            Box(main).Text = Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()")   ' typed without a last line break
             Menu(main, "PlayScriptToolStripMenuItem")
             Dim slot = Runner(main).Stage.Resolve("TMAFE")
             Dim drop = Sub() Raise(slot, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))

@@ -239,6 +239,12 @@ Public Class ActorStage
     Public Sub BindAlias(aliasName As String, slotId As Integer)
         aliasName = NormalizeAliasName(aliasName)
         ' slotId must be 1..MaxSlots, otherwise the _slots lookup below throws.
+        Dim old = _slots(slotId).AliasName
+        ' A slot taken over from another alias forgets that alias and its actor.
+        If old <> "" AndAlso Not String.Equals(old, aliasName, StringComparison.OrdinalIgnoreCase) Then
+            _aliasToSlotId.Remove(old)
+            _slots(slotId).ActorControl.SourceFile = ""
+        End If
         _aliasToSlotId(aliasName) = slotId
         _slots(slotId).AliasName = aliasName
     End Sub

@@ -162,7 +162,7 @@ Partial Public Class Actor_Toolkit
         Dim child = ActiveMdiChild
         If child Is Nothing Then Return
 
-        Dim ctrl = FindControlRecursive(child, "FrontierActorControl1")
+        Dim ctrl = ActiveChildActorControl(child)
         If ctrl Is Nothing Then Exit Sub
 
         Dim actor = TryCast(ctrl, FrontierUtopia.FrontierActorControl)
@@ -178,7 +178,7 @@ Partial Public Class Actor_Toolkit
         Dim child = ActiveMdiChild
         If child Is Nothing Then Return
 
-        Dim ctrl = FindControlRecursive(child, "FrontierActorControl1")
+        Dim ctrl = ActiveChildActorControl(child)
         If ctrl Is Nothing Then Exit Sub
 
         Dim actor = TryCast(ctrl, FrontierUtopia.FrontierActorControl)
@@ -196,7 +196,7 @@ Partial Public Class Actor_Toolkit
         Dim child = ActiveMdiChild
         If child Is Nothing Then Return
 
-        Dim ctrl = FindControlRecursive(child, "FrontierActorControl1")
+        Dim ctrl = ActiveChildActorControl(child)
         If ctrl Is Nothing Then Exit Sub
 
         Dim actor = TryCast(ctrl, FrontierUtopia.FrontierActorControl)
@@ -215,7 +215,7 @@ Partial Public Class Actor_Toolkit
         Dim child = ActiveMdiChild
         If child Is Nothing Then Return
 
-        Dim ctrl = FindControlRecursive(child, "FrontierActorControl1")
+        Dim ctrl = ActiveChildActorControl(child)
         If ctrl Is Nothing Then Exit Sub
 
         Dim actor = TryCast(ctrl, FrontierUtopia.FrontierActorControl)
@@ -236,6 +236,14 @@ Partial Public Class Actor_Toolkit
             m.Invoke(target, Nothing)
         End If
     End Sub
+
+    ' Main (Actor) keeps its actors in stage slots, so its active slot's actor is the child's actor.
+    Private Shared Function ActiveChildActorControl(child As Form) As Control
+        If TypeOf child Is Form3 Then
+            Try : Return CType(child, Form3).GetCurrentActorControl() : Catch : Return Nothing : End Try
+        End If
+        Return FindControlRecursive(child, "FrontierActorControl1")
+    End Function
 
     ''' <summary>
     ''' This is a depth-first, pre-order search with case-insensitive names. The first match wins,

@@ -163,13 +163,10 @@ Public Class Form3
         SetActiveSlot(slotId)
     End Sub
     ''' <summary>
-    ''' These coordinates must match Panel1.Location in the designer; moving Panel1 requires
-    ''' changing them here.
+    ''' Panel1's screen position, also when the form is scaled.
     ''' </summary>
     Private Function GetDefaultSpawnScreenPoint() As Point
-        ' Panel1.Location (306,12) is relative to Me (Form3)
-        ' Convert that to screen coordinates so slot.Location = correct
-        Return Me.PointToScreen(New Point(306, 12))
+        Return Me.PointToScreen(Panel1.Location)
     End Function
     Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Button2.ContextMenuStrip = ContextMenuStrip1
@@ -561,7 +558,7 @@ Public Class Form3
     End Sub
 
     Private Sub AttachSharedContextMenu()
-        Dim ctrls = New Control() {Button2, ComboBoxActors, ActionComboBox, TextBox1, TextBox2, Panel1}
+        Dim ctrls = New Control() {Button2, ComboBoxActors, PropComboBox, ActionComboBox, TextBox1, TextBox2, Panel1}
         For Each c In ctrls
             ' Removing before adding keeps exactly one MouseDown handler per control if this runs
             ' again.

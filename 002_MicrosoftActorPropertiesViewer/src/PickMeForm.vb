@@ -47,7 +47,8 @@ Public Class PickMeForm
         Dim anis = Directory.GetFiles(_actorDir, "*.ani", SearchOption.TopDirectoryOnly)
         ' .act and .ani files are merged into one list ordered by file name, ignoring case, and
         ' Back/Next step through this order.
-        _files = acts.Concat(anis).OrderBy(Function(p) Path.GetFileName(p), StringComparer.OrdinalIgnoreCase).ToArray()
+        ' Upper-case extensions too, where names are case-sensitive.
+        _files = acts.Concat(anis).Concat(Directory.GetFiles(_actorDir, "*.ACT")).Concat(Directory.GetFiles(_actorDir, "*.ANI")).Distinct().OrderBy(Function(p) Path.GetFileName(p), StringComparer.OrdinalIgnoreCase).ToArray()
 
         ' After a rescan, keep _index inside the new list: -1 when empty, otherwise reset to 0 if
         ' it fell out of range.

@@ -24,6 +24,8 @@ Public Class ScriptForm
         End Get
     End Property
     Public Sub AppendLine(line As String)
+        ' A last line typed without its line break is ended first, so the two lines stay apart.
+        If TextBox1.TextLength > 0 AndAlso Not TextBox1.Text.EndsWith(vbLf) Then TextBox1.AppendText(Environment.NewLine)
         TextBox1.AppendText(line & Environment.NewLine)
     End Sub
 
