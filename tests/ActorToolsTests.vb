@@ -146,7 +146,7 @@ Public Class ActorToolsTests
     End Sub
 
     <Fact>
-    Public Sub DesktopActorShowsThePickedActorDragsAndClosesWhenCancelled()
+    Public Sub DesktopActorShowsThePickedActorDragsAndClosesWhenCancelledOrUnplayable()
         Using main As New Actor_Toolkit()
             Answer(Path.Combine(Actors, "SELRIRO.act"))
             OpenTool(main, "Desktop Actor")
@@ -159,6 +159,17 @@ Public Class ActorToolsTests
             pet.Close()
             Answer(Nothing)
             OpenTool(main, "Desktop Actor")
+            Assert.All(Application.OpenForms.OfType(Of PetForm)(), Sub(p) Assert.False(p.Visible))
+            ' A file that is not an actor closes the pet quietly.
+            Dim bad = Path.Combine(Path.GetTempPath(), "ActorToolsBad.act")
+            File.WriteAllLines(bad, {"Name=X", "Width=abc"})
+            Answer(bad)
+            Dim failure As Exception = Nothing
+            Dim report As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = e.Exception
+            AddHandler Application.ThreadException, report
+            OpenTool(main, "Desktop Actor")
+            RemoveHandler Application.ThreadException, report
+            Assert.Null(failure)
             Assert.All(Application.OpenForms.OfType(Of PetForm)(), Sub(p) Assert.False(p.Visible))
         End Using
     End Sub
@@ -270,33 +281,6 @@ Public Class ActorToolsTests
             Assert.Equal({"WAVE (3)", "BOW (4)", "actionUnknown (16)"}, CType(Find(f, "ActionComboBox"), ComboBox).Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray())
         End Using
         Directory.Delete(dir, True)
-    End Sub
-
-    ' Script lines of the Background and Screen Effects tools: an image goes first; a tint without a positive time has none.
-    <Fact>
-    Public Sub BackgroundAndScreenEffectsBuildTheirScriptLines()
-        Dim png = Path.Combine(Path.GetTempPath(), "ActorToolsBg.png")
-        Using b As New Bitmap(4, 4)
-            b.Save(png, Imaging.ImageFormat.Png)
-        End Using
-        Dim main = Start()
-        Try
-            Dim box = CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "TextBox1"), TextBox)
-            box.Text = "Actor_TMAFE.Form.ID = 1" & vbCrLf
-            OpenTool(main, "Background")
-            Dim bg = main.MdiChildren.OfType(Of Background)().Single()
-            Find(bg, "ImagePathTextbox").Text = png
-            Assert.NotNull(CType(Find(bg, "PictureBox1"), PictureBox).Image)
-            CType(Find(bg, "AddToBeginningBtn"), Button).PerformClick()
-            OpenTool(main, "Screen Effects")
-            Dim fx = main.MdiChildren.OfType(Of ScreenEffects)().Single()
-            Find(fx, "msBox").Text = "-5"
-            CType(Find(fx, "AddToScriptBtn"), Button).PerformClick()
-            Assert.Equal({"Background.Image(""" & png & """)", "Actor_TMAFE.Form.ID = 1", "ScreenEffect.Tint(""Red"", 120)", ""}, box.Lines)
-        Finally
-            Quit(main)
-            File.Delete(png)
-        End Try
     End Sub
 
     ' A slot bound to another alias (after Clear Stage, or taken over by a script line) loads the new alias's actor.

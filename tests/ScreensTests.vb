@@ -33,8 +33,14 @@ Public Class ScreensTests
             f.Show()
             f.Controls("btnListBack").BackColor = Color.Navy
             f.Controls("btnListFore").BackColor = Color.Yellow
-            f.SaveSettings()
-            Dim tools = Find(main, "lstTools")
+            ' An assistant path that names no file is refused: the window stays open and nothing is saved.
+            Dim before = Settings("AssistantPath"), tools = Find(main, "lstTools"), message = AnswerMessage()
+            f.Controls("txtAssistant").Text = "ACTORS/NOPE.act"
+            Click(Find(f, "btnSave"))
+            Assert.Equal({"Settings: The assistant file was not found: ACTORS/NOPE.act", "False", before, "False"}, {message(), f.IsDisposed.ToString(), Settings("AssistantPath"), (tools.BackColor = Color.Navy).ToString()})
+            f.Controls("txtAssistant").Text = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS", "TMAFE.act")
+            Click(Find(f, "btnSave"))
+            Assert.True(f.IsDisposed)
             Assert.Equal({Color.Navy, Color.Yellow}, {tools.BackColor, tools.ForeColor})
             Using again As New SettingsDialogbox()
                 again.Show()

@@ -202,33 +202,48 @@ Public Class ScriptTests
         End Try
     End Sub
 
+    ' The tool windows add their lines whatever the Record box says: Background's image goes first, a tint without a positive
+    ' time has none. Played, a lasting tint that follows a timed one stays; a timed tint alone clears itself.
     <Fact>
     Public Sub BackgroundScreenAndSoundToolWindowsWriteLinesThatPlay()
-        Dim wav = Path.Combine(Dir, "a.wav")
+        Dim wav = Path.Combine(Dir, "a.wav"), png = Path.Combine(Dir, "bg.png")
         Using w As New BinaryWriter(File.Create(wav))
             w.Write("RIFF".ToCharArray()) : w.Write(36 + 800) : w.Write("WAVEfmt ".ToCharArray()) : w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1))
             w.Write(8000) : w.Write(8000) : w.Write(CShort(1)) : w.Write(CShort(8)) : w.Write("data".ToCharArray()) : w.Write(800) : w.Write(New Byte(799) {})
         End Using
+        Using b As New Bitmap(4, 4)
+            b.Save(png, Imaging.ImageFormat.Png)
+        End Using
         Dim main = Start()
         Try
+            CType(Find(main.MdiChildren.OfType(Of ScriptForm)().Single(), "CheckBox1"), CheckBox).Checked = False
             OpenTool(main, "Background")
-            CType(Find(main.MdiChildren.OfType(Of Background)().Single(), "addToCurrentPstnBtn"), Button).PerformClick()
+            Dim bg = main.MdiChildren.OfType(Of Background)().Single()
+            CType(Find(bg, "addToCurrentPstnBtn"), Button).PerformClick()
             OpenTool(main, "Screen Effects")
             Dim fx = main.MdiChildren.OfType(Of ScreenEffects)().Single()
             Find(fx, "msBox").Text = "300"
+            CType(Find(fx, "AddToScriptBtn"), Button).PerformClick()
+            Find(fx, "msBox").Text = "-5"
             CType(Find(fx, "AddToScriptBtn"), Button).PerformClick()
             OpenTool(main, "Sound Effects")
             Dim snd = main.MdiChildren.OfType(Of SoundEffects)().Single()
             Find(snd, "TextBox1").Text = wav
             CType(Find(snd, "AddToScriptbtn"), Button).PerformClick()
-            Assert.Equal({"Background.Color(""Black"")", "ScreenEffect.Tint(""Red"", 120, 300)", "SoundEffect.Play(""" & wav & """)"}, Lines(main))
+            Find(bg, "ImagePathTextbox").Text = png
+            Assert.NotNull(CType(Find(bg, "PictureBox1"), PictureBox).Image)
+            CType(Find(bg, "AddToBeginningBtn"), Button).PerformClick()
+            Assert.Equal({"Background.Image(""" & png & """)", "Background.Color(""Black"")", "ScreenEffect.Tint(""Red"", 120, 300)", "ScreenEffect.Tint(""Red"", 120)", "SoundEffect.Play(""" & wav & """)"}, Lines(main))
 
             Menu(main, "PlayScriptToolStripMenuItem")
             Assert.Equal(Color.Black.ToArgb(), Application.OpenForms.OfType(Of BackgroundWindow)().Single().BackColor.ToArgb())
+            Pump(Function() False, 800)
             Dim tint = Application.OpenForms.OfType(Of ScreenTintWindow)().Single()
             Assert.Equal({Color.Red.ToArgb(), 120 / 255.0}, {tint.BackColor.ToArgb(), tint.Opacity})
-            Pump(Function() tint.IsDisposed, 3000)
-            Assert.True(tint.IsDisposed)
+            Box(main).Text = "ScreenEffect.Tint(""Blue"", 120, 300)"
+            Menu(main, "PlayScriptToolStripMenuItem")
+            Pump(Function() Not Application.OpenForms.OfType(Of ScreenTintWindow)().Any(), 3000)
+            Assert.True(tint.IsDisposed AndAlso Not Application.OpenForms.OfType(Of ScreenTintWindow)().Any())
         Finally
             Quit(main)
             File.Delete(wav)
@@ -267,7 +282,8 @@ Public Class ScriptTests
         Assert.False(r.IsPlayingBack)
     End Sub
 
-    ' A wait ends when its action is done; a line failing after it, or a second Play, ends the run instead of leaving it playing.
+    ' A wait ends when its action is done; a line failing after it ends the run with Play's "Script error" message (the
+    ' program goes on), and a second Play ends the run before it instead of leaving it playing.
     <Fact>
     Public Sub AFailureAfterAWaitOrASecondPlayEndsTheRun()
         Dim out = Path.Combine(Dir, "s9.txt")
@@ -275,8 +291,9 @@ Public Class ScriptTests
         Try
             r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.Speak(""Hi"", 200)", "Actor_Bob.ShowActor()"))
             Assert.True(r.IsPlayingBack)
-            Dim failure = Record.Exception(Sub() Pump(Function() Not r.IsPlayingBack))
-            Assert.Equal({"Alias 'Bob' is not bound to a slot (missing Actor_Bob.Form.ID = N).", "False"}, {failure?.Message, r.IsPlayingBack.ToString()})
+            Dim message = AnswerMessage()
+            Pump(Function() message() IsNot Nothing)
+            Assert.Equal({"Script error: Alias 'Bob' is not bound to a slot (missing Actor_Bob.Form.ID = N).", "False"}, {message(), r.IsPlayingBack.ToString()})
             r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()", "SELNENEX.FileWrite(""" & out & """, ""first"")"))
             r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.ShowActor()"))
             Pump(Function() Not r.IsPlayingBack)

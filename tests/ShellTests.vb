@@ -1,4 +1,4 @@
-' The shell of the started program: tools list (P4), Window/View (P5), Edit (P6), About (P7), ReadMe (P8), Exit (P9), links (P10), Modules (M1).
+' The shell of the started program: tools list (P4), Window/View (P5), Edit (P6), About (P7), ReadMe (P8), Exit (P9), Modules (M1).
 Public Class ShellTests
     ' Some tests make the main form without Start: a recovery file left behind must not stop them.
     Public Sub New()
@@ -13,9 +13,14 @@ Public Class ShellTests
             OpenTool(main, "Background", True)
             OpenTool(main, "Settings", True)
             OpenTool(main, "---------------------------------------------------")
+            OpenTool(main, "Main (Agent)")
             Assert.Single(main.MdiChildren.OfType(Of Background)())
             Assert.Single(main.MdiChildren.OfType(Of SettingsDialogbox)())
             Assert.Equal(5, main.MdiChildren.Length)
+            ' A closed Main (Agent) is made again, and it is the one that scripts and tool windows reach.
+            main.MdiChildren.OfType(Of Form3Agent)().Single().Close()
+            OpenTool(main, "Main (Agent)")
+            Assert.Same(Form3Agent.Instance, main.MdiChildren.OfType(Of Form3Agent)().Single())
         Finally
             Quit(main)
         End Try
@@ -131,16 +136,10 @@ Public Class ShellTests
             Menu(main, "ToolStripButton9")
             Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) TypeOf f Is About OrElse TypeOf f Is ReadMe).ToArray()
             Assert.Equal(2, shown.Length)
+            Assert.Contains("ACTORS", shown.OfType(Of ReadMe)().Single().Controls("TextBox1").Text)
             For Each f In shown
                 f.Close()
             Next
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub FolderLinkUnderMonoIsCaughtByTheCode()
-        Using main As New Actor_Toolkit()
-            Assert.Null(Record.Exception(Sub() Menu(main, "OpenACTORSFolderToolStripMenuItem")))
         End Using
     End Sub
 

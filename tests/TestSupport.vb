@@ -82,6 +82,22 @@ Public Module TestSupport
         AddHandler Application.Idle, h
     End Sub
 
+    ' Answers the next message box with OK; the function gives its "caption: text" once it came, else Nothing.
+    Public Function AnswerMessage() As Func(Of String)
+        ' A timer, not Application.Idle: Mono raises no Idle inside a message box that a timer's tick opened.
+        Dim seen As String = Nothing
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                               If box Is Nothing Then Return
+                               t.Dispose()
+                               seen = box.Text & ": " & CStr(box.GetType().GetField("msgbox_text", Hidden).GetValue(box))
+                               box.DialogResult = DialogResult.OK
+                           End Sub
+        t.Start()
+        Return Function() seen
+    End Function
+
     ' Using KeepSettings(): every setting is put back (and saved) at the end, also lists the program changes in place.
     Public Function KeepSettings() As IDisposable
         Return New SettingsKept()

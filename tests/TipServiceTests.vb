@@ -135,14 +135,10 @@ Public Class TipServiceTests
         Dim w = Open(Of TipPopupWindow)().Single()
         ' Right of the point does not fit on screen, so the arrow is on the left and its tip is pixel 0.
         Assert.Equal(b.PointToScreen(New Point(40, 15)), New Point(w.Left, w.Top + w.Height \ 2))
-    End Sub
-
-    <Fact>
-    Public Sub ArrowStyleIsKeptEvenWhenItDoesNotFit()
-        Dim b As New Button With {.Location = New Point(10, 20), .Size = New Size(80, 30)}
-        Host(b)
+        ' An arrow style is kept even where it does not fit.
+        w.Close()
         FrontierTip.Show("Tip", "Body", b, BalloonStyle.ArrowRight, 0, False, True)
-        Dim w = Open(Of TipPopupWindow)().Single()
+        w = Open(Of TipPopupWindow)().Single()
         Assert.Equal(b.PointToScreen(New Point(40, 15)).X, w.Right - 1)
         Assert.True(w.Left < 0)
     End Sub

@@ -80,8 +80,8 @@ Public Class TipPopupWindow
         If clickToClose Then AddHandler MyBase.MouseDown, AddressOf CloseOnClick
 
         _timer = New Timer()
-        ' When autoCloseMs is zero or negative, the timer is never started and only a click closes
-        ' the window.
+        ' When autoCloseMs is zero or negative, the timer is never started: a click closes the window
+        ' (with clickToClose), or the caller does.
         If _autoCloseMs > 0 Then
             _timer.Interval = _autoCloseMs
             AddHandler _timer.Tick, AddressOf AutoCloseTick

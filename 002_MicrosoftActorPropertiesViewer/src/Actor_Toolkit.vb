@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports FrontierTipService
 
 Partial Public Class Actor_Toolkit
@@ -346,10 +346,16 @@ Partial Public Class Actor_Toolkit
 
 
             Case "Main (Agent)"
-                _agentForm = New Form3Agent()
-                _agentForm.MdiParent = Me
-                _agentForm.ScriptUI = _scriptForm
-                _agentForm.Show()
+                ' One Main (Agent): the open one is brought forward, a new one made only when none is open.
+                _agentForm = Form3Agent.Instance
+                If _agentForm IsNot Nothing AndAlso Not _agentForm.IsDisposed Then
+                    _agentForm.Activate()
+                Else
+                    _agentForm = New Form3Agent()
+                    _agentForm.MdiParent = Me
+                    _agentForm.ScriptUI = _scriptForm
+                    _agentForm.Show()
+                End If
 
             Case "MACE (Module)"
 

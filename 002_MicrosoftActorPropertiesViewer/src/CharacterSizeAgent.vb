@@ -90,8 +90,9 @@ Public Class CharacterSizeAgent
         End Try
     End Sub
     ''' <summary>
-    ''' Resizes live on every change and swallows errors, because this also fires while the form is
-    ''' loading. Before the handle exists (InitializeComponent) it would reset the agent to 100.
+    ''' Resizes live on every change and swallows errors (such as no agent open), also while Load sets
+    ''' the value. While InitializeComponent runs there is no handle yet: it returns, or it would reset
+    ''' the agent to 100.
     ''' </summary>
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
         If Not IsHandleCreated Then Return

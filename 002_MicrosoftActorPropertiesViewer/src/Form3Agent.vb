@@ -89,19 +89,21 @@ Public Class Form3Agent
     End Function
 
     ''' <summary>
-    ''' Lines are written only while the Script window's Record box is checked and no script plays.
+    ''' Writes a line to the Script window, as the agent tool windows' Add to Script buttons do.
     ''' </summary>
     Public Sub AppendAgentLineToScript(line As String)
-        Dim stage = ScriptRunner.CurrentStage
-        If ScriptUI IsNot Nothing AndAlso ScriptUI.RecordEnabled AndAlso (stage Is Nothing OrElse stage.ShouldRecord Is Nothing OrElse stage.IsRecording()) Then ScriptUI.AppendLine(line)
+        If ScriptUI IsNot Nothing Then ScriptUI.AppendLine(line)
     End Sub
 
     Public Sub InsertAgentLineAtTop(line As String)
         If ScriptUI IsNot Nothing Then ScriptUI.TextBox1.Text = line & Environment.NewLine & ScriptUI.TextBox1.Text
     End Sub
 
+    ' Main (Agent)'s own acts and Character Size are written only while the Script window's Record box is
+    ' checked and no script plays.
     Private Sub Record(command As String)
-        AppendAgentLineToScript(MakeAgentLine(command))
+        Dim stage = ScriptRunner.CurrentStage
+        If ScriptUI IsNot Nothing AndAlso ScriptUI.RecordEnabled AndAlso (stage Is Nothing OrElse stage.ShouldRecord Is Nothing OrElse stage.IsRecording()) Then AppendAgentLineToScript(MakeAgentLine(command))
     End Sub
 
     Public Function GetAgentCurrentSizePercent() As Integer

@@ -78,11 +78,17 @@ Public Class PetForm
             Exit Sub
         End If
 
-        FrontierActorControl1.SourceFile = OpenFileDialog1.FileName
-        ' This must follow SourceFile, because the actions come from the loaded file's engine.
-        CacheActionIds()
+        ' A file that can't be loaded or played closes the pet quietly, as its callers' Try intends
+        ' (under Mono an exception from Load does not reach them).
+        Try
+            FrontierActorControl1.SourceFile = OpenFileDialog1.FileName
+            ' This must follow SourceFile, because the actions come from the loaded file's engine.
+            CacheActionIds()
 
-        FrontierActorControl1.PlayAction(2)
+            FrontierActorControl1.PlayAction(2)
+        Catch
+            Me.Close()
+        End Try
     End Sub
 
     Private Sub CacheActionIds()

@@ -29,6 +29,14 @@ Public Class ScreenTintCommand
         End If
         RemoveExisting()
 
+        ' Drops an earlier timer so an old duration can't clear this tint early.
+        If _clearTimer IsNot Nothing Then
+
+            _clearTimer.Stop()
+            _clearTimer.Dispose()
+            _clearTimer = Nothing
+        End If
+
         'Create and show the new tint
         _tintWindow = New ScreenTintWindow(ColorText, Alpha)
         _tintWindow.Show()
@@ -39,14 +47,6 @@ Public Class ScreenTintCommand
 
         'Optional auto-clear based on duration
         If DurationMs > 0 Then
-            ' Drops an earlier timer so an old duration can't clear this tint early.
-            If _clearTimer IsNot Nothing Then
-
-                _clearTimer.Stop()
-                _clearTimer.Dispose()
-                _clearTimer = Nothing
-            End If
-
             _clearTimer = New Timer()
             _clearTimer.Interval = DurationMs
             AddHandler _clearTimer.Tick, AddressOf ClearTimer_Tick

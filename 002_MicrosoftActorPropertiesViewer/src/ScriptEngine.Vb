@@ -136,6 +136,15 @@ Public Class ScriptEngine
 
     End Sub
 
+    ' After a wait the caller is an event handler: a failing line ends the run with Play's message.
+    Private Sub ResumeRun()
+        Try
+            ContinueRun()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Script error")
+        End Try
+    End Sub
+
     ' waits
     Public Sub WaitForAction(ctrl As FrontierActorControl, actionId As Integer, Optional anyAction As Boolean = False, Optional timeoutMs As Integer = 15000)
         Me.ClearWaitHandlers()
@@ -183,7 +192,7 @@ Public Class ScriptEngine
         If Me._waitAnyAction OrElse actionId = Me._waitActionId Then
             Me.ClearWaitHandlers()
             Me._waiting = False
-            Me.ContinueRun()
+            Me.ResumeRun()
         End If
     End Sub
 
@@ -192,14 +201,14 @@ Public Class ScriptEngine
         If Me._waitAnyToken OrElse token = Me._waitSpeakToken Then
             Me.ClearWaitHandlers()
             Me._waiting = False
-            Me.ContinueRun()
+            Me.ResumeRun()
         End If
     End Sub
 
     Private Sub OnMoveFinished(sender As Object, e As EventArgs)
         Me.ClearWaitHandlers()
         Me._waiting = False
-        Me.ContinueRun()
+        Me.ResumeRun()
     End Sub
 
     ' timeout
@@ -220,7 +229,7 @@ Public Class ScriptEngine
 
         ClearWaitHandlers()
         Me._waiting = False
-        Me.ContinueRun()
+        Me.ResumeRun()
     End Sub
 
     Private Sub ClearWaitHandlers()

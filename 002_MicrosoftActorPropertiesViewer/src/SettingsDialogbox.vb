@@ -25,6 +25,11 @@ Public Class SettingsDialogbox
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        ' The guide loads the assistant at every start, so a path naming no file is not saved.
+        If Not File.Exists(txtAssistant.Text) Then
+            MessageBox.Show(Me, "The assistant file was not found: " & txtAssistant.Text, "Settings")
+            Exit Sub
+        End If
         SaveSettings()
         Me.Close()
     End Sub
