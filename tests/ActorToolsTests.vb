@@ -81,6 +81,7 @@ Public Class ActorToolsTests
             Answer(Path.Combine(Actors, "SELRIRO.act"))
             Menu(main, "InPropertiesViewerToolStripMenuItem")
             Dim pv = main.MdiChildren.OfType(Of Form2)().Single()
+            Assert.EndsWith("|*.ANI", CType(GetType(Form2).GetField("_OpenFileDialog1", Hidden).GetValue(pv), OpenFileDialog).Filter)
             Assert.Equal({"Selriro", "2", "11", "128", "128", "0 KB"}, {"TextBox2", "TextBox3", "TextBox5", "TextBox6", "TextBox7", "TextBox4"}.Select(Function(n) Find(pv, n).Text).ToArray())
             CType(Find(pv, "ActionComboBox"), ComboBox).SelectedIndex = 3
             Dim actor = CType(Find(pv, "FrontierActorControl1"), FrontierActorControl)
@@ -99,6 +100,7 @@ Public Class ActorToolsTests
     Public Sub TableGeneratorBuildsTheActorTableAndCopiesIt()
         Using f As New Form4()
             f.Show()
+            Assert.EndsWith("|*.ANI", CType(GetType(Form4).GetField("_OpenFileDialog1", Hidden).GetValue(f), OpenFileDialog).Filter)
             Answer(Path.Combine(Actors, "TMAFE.act"))
             Click(Find(f, "FrontierLabelControl1"))
             Dim table = Find(f, "TextBox1").Text

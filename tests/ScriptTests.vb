@@ -55,11 +55,21 @@ Public Class ScriptTests
             Assert.Equal(Box(main).Text, File.ReadAllText(a))
             Answer(b) : Menu(main, "SaveAsToolStripMenuItem")
             Assert.Equal(Box(main).Text, File.ReadAllText(b))
+            Box(main).AppendText(Environment.NewLine & "Actor_TMAFE.HideActor()")
+            Menu(main, "SaveToolStripMenuItem")   ' now to the Save As file
+            Assert.Equal(Box(main).Text, File.ReadAllText(b))
+            Assert.DoesNotContain("HideActor", File.ReadAllText(a))
             Box(main).Clear()
             Menu(main, "NewToolStripMenuItem")   ' an empty script is not asked about; the new one has no file
             Box(main).Text = "Prop_STAR.ShowActor()"
             Answer(c) : Menu(main, "ToolStripButton6")
             Assert.Equal("Prop_STAR.ShowActor()", File.ReadAllText(c))
+            Box(main).AppendText(Environment.NewLine & "Prop_STAR.HideActor()")
+            Dim asked = AnswerMessage()   ' OK is no answer to Save? Yes/No/Cancel: the load is cancelled
+            Menu(main, "ToolStripButton5")
+            Assert.Equal({"SELNENEX: Save current script?", "Prop_STAR.ShowActor()" & Environment.NewLine & "Prop_STAR.HideActor()"}, {asked(), Box(main).Text})
+            Box(main).Text = File.ReadAllText(c)
+            Menu(main, "ToolStripButton6")
             Answer(b) : Menu(main, "ToolStripButton5")
             Assert.Equal(File.ReadAllText(b), Box(main).Text)
         Finally
@@ -264,6 +274,24 @@ Public Class ScriptTests
         Assert.Equal(2, CType(cmds(5), PlayActionCommand).ActionId)
     End Sub
 
+    ' SELNENEX functions: an empty text in If, a number stored with a decimal point under any culture, and Math over the
+    ' actor's own properties.
+    <Fact>
+    Public Sub SelnenexFunctionsKeepEmptyTextsDecimalsAndTheActorsContext()
+        Dim out = Path.Combine(Dir, "sx.txt"), culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            SelnenexRuntime.TryHandleCommandLine("SELNENEX.SetVar(""n"", ""2.5"")")
+            SelnenexRuntime.TryHandleCommandLine("SELNENEX.FileWrite(""" & out & """, ""[SELNENEX.If(1=2, """""""", """"no"""")] SELNENEX.GetVarNum(""""n"""")"")")
+            Assert.Equal("[no] 2.5", File.ReadAllText(out))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Using actor As New FrontierActorControl() With {.SourceFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS", "TMAFE.act")}
+            Assert.Equal("113", SelnenexRuntime.ExpandFunctions("SELNENEX.Math(SELNENEX.ActorProp(""pixelwidth"") + 1)", Nothing, Nothing, actor))
+        End Using
+    End Sub
+
     ' A bad line stops the play before anything runs; a line that fails while playing stops it there.
     <Fact>
     Public Sub BadLinesAreRefusedWithTheirMessage()
@@ -299,6 +327,12 @@ Public Class ScriptTests
             Pump(Function() Not r.IsPlayingBack)
             Pump(Function() File.Exists(out), 2500)
             Assert.Equal({False, True}, {File.Exists(out), stage.Resolve("TMAFE").Visible})
+            ' Speech longer than the usual 12 s wait is waited for to its end.
+            r.RunHybrid(stage, Nothing, Script("Actor_TMAFE.Form.ID = 1", "Actor_TMAFE.Speak(""Hi"", 13000)", "SELNENEX.FileWrite(""" & out & """, ""after"")"))
+            Pump(Function() File.Exists(out), 12500)
+            Assert.False(File.Exists(out))
+            Pump(Function() File.Exists(out), 3000)
+            Assert.True(File.Exists(out))
         Finally
             r.Stop()
         End Try

@@ -217,19 +217,18 @@ Public NotInheritable Class TipPageParser
                     sb.Append(""""c) : i += 2 : Continue While
                 ElseIf n = "x"c OrElse n = "X"c Then
                     ' \x takes exactly two hex digits, so \x41 gives "A". With fewer than two
-                    ' characters after it, the backslash stays literal.
-                    If i + 3 < s.Length Then
-                        Dim hex = s.Substring(i + 2, 2)
-                        Dim v = Convert.ToInt32(hex, 16)
+                    ' characters after it, or two that are not hex digits, the backslash stays literal.
+                    Dim v As Integer
+                    If i + 3 < s.Length AndAlso Integer.TryParse(s.Substring(i + 2, 2), Globalization.NumberStyles.AllowHexSpecifier, Nothing, v) Then
                         sb.Append(ChrW(v))
                         i += 4
                         Continue While
                     End If
-                ElseIf Char.IsDigit(n) Then
-                    ' Reads up to three digits as octal, so \101 gives "A".
+                ElseIf n >= "1"c AndAlso n <= "7"c Then
+                    ' Reads up to three octal digits, so \101 gives "A"; \8 and \9 stay literal.
                     Dim j = i + 1
                     Dim oct As New StringBuilder()
-                    While j < s.Length AndAlso oct.Length < 3 AndAlso Char.IsDigit(s(j))
+                    While j < s.Length AndAlso oct.Length < 3 AndAlso s(j) >= "0"c AndAlso s(j) <= "7"c
                         oct.Append(s(j)) : j += 1
                     End While
                     Dim v = Convert.ToInt32(oct.ToString(), 8)

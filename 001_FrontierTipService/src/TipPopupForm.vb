@@ -70,7 +70,10 @@ Public Class TipPopupForm
         Dim maxTextWidth As Integer = 320
         ' Header and body wrap at 320 px. The header is measured bold to match how OnPaint draws
         ' it.
-        Dim headerSize = TextRenderer.MeasureText(_header, New Drawing.Font(Font, FontStyle.Bold), New Size(maxTextWidth, 0), TextFormatFlags.WordBreak)
+        Dim headerSize As Size
+        Using boldFont As New Drawing.Font(Font, FontStyle.Bold)
+            headerSize = TextRenderer.MeasureText(_header, boldFont, New Size(maxTextWidth, 0), TextFormatFlags.WordBreak)
+        End Using
         Dim bodySize = TextRenderer.MeasureText(_body, Font, New Size(maxTextWidth, 0), TextFormatFlags.WordBreak)
 
         ' Width is never under 220. For example, a 300 px wide body gives 300 + 12 + 12 = 324.
@@ -188,10 +191,10 @@ Public Class TipPopupForm
         ' Smoothing is off so the border pixels line up with the hard-edged region.
         e.Graphics.SmoothingMode = SmoothingMode.None
         ' Draw border
-        Using p = New Pen(Color.FromArgb(120, 120, 120))
+        Using p = New Pen(Color.FromArgb(120, 120, 120)), path = GetCurrentPath()
             ' GetCurrentPath must keep the same geometry as ApplyRegion. Otherwise the border
             ' drifts off the clipped edge.
-            e.Graphics.DrawPath(p, GetCurrentPath())
+            e.Graphics.DrawPath(p, path)
         End Using
 
         Dim rc As New Rectangle(Padding.Left, Padding.Top, 0, 0)
@@ -276,6 +279,12 @@ Public Class TipPopupForm
         ' Stopped first so no further Tick arrives after the form closes.
         _timer.Stop()
         Me.Close()
+    End Sub
+
+    ' A click can close the tip before the auto-close timer fires; the timer goes with the form.
+    Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
+        _timer?.Dispose()
+        MyBase.OnFormClosed(e)
     End Sub
 
     Private Sub TipPopupForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

@@ -9,6 +9,13 @@ Partial Class TipPopupWindow
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' The timer, fonts and arrow bitmap are this window's own.
+            If disposing Then
+                _timer.Dispose()
+                _headerFont.Dispose()
+                _bodyFont.Dispose()
+                _arrowBmp?.Dispose()
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try

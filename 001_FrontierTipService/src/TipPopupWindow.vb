@@ -130,8 +130,10 @@ Public Class TipPopupWindow
             requestedOrder = {Side.Right, Side.Left, Side.Down, Side.Up}
         End If
 
+        Dim tried As New List(Of LayoutResult)
         For Each s In requestedOrder
             Dim layout = ComputeLayout(s, balloonW, balloonH, wa)
+            tried.Add(layout)
 
             If best Is Nothing Then best = layout
 
@@ -144,6 +146,10 @@ Public Class TipPopupWindow
             End If
         Next
 
+        ' Each layout read its own arrow bitmap; only the chosen one is kept (Dispose releases it).
+        For Each result In tried
+            If result IsNot best Then result.ArrowBmp.Dispose()
+        Next
         _side = best.Side
         _arrowBmp = best.ArrowBmp
         _balloonRect = best.BalloonRect

@@ -85,6 +85,7 @@ Public Class TipService
             ' Counted before ShowDialog, which blocks until the tip closes.
             _tracking.IncrementShown(tipId)
             form.ShowDialog(parent)
+            form.Dispose()
         Else
             _tracking.IncrementShown(tipId)
             form.Show(parent)

@@ -64,7 +64,7 @@ Partial Public Class ActorSlotForm
 #Region " Dragging "
     Private _userIsDraggingWindow As Boolean
     ''' <summary>
-    ''' Starts at Point.Empty, so WndProc does not record a drag that ends exactly at (0,0).
+    ''' Set where each drag starts, so WndProc records a drag only if it ends somewhere else.
     ''' </summary>
     Private _lastRecordedLocation As Point = Point.Empty
 
@@ -73,6 +73,7 @@ Partial Public Class ActorSlotForm
     Friend Sub BeginUserDragAndSelect()
         If RequestSelectSlot IsNot Nothing Then RequestSelectSlot.Invoke(SlotId)
         _userIsDraggingWindow = True
+        _lastRecordedLocation = Me.Location
     End Sub
 
     Public Sub ForceTopMostNoActivate()
@@ -440,9 +441,11 @@ Partial Public Class ActorSlotForm
             _filters(owner.Handle) = Me
         End Sub
 
+        ' Called once, when the owner closes, so the entry is dropped with it.
         Public Shared Function GetExisting(owner As ActorSlotForm) As SlotDragMessageFilter
             Dim f As SlotDragMessageFilter = Nothing
             _filters.TryGetValue(owner.Handle, f)
+            _filters.Remove(owner.Handle)
             Return f
         End Function
 

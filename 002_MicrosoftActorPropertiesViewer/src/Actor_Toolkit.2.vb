@@ -444,10 +444,10 @@ Partial Public Class Actor_Toolkit
                 actorBuffer.AppendLine(stageLine)
             Else
                 ' Prefer Agent-style lines again for control lines; fallback to Stage/Actor parser.
+                ' Pending stage lines are flushed first, so they play before an agent runs this line.
                 Dim agent As Form3Agent = Form3Agent.Instance
-                If agent IsNot Nothing AndAlso Not agent.IsDisposed AndAlso agent.TryExecuteScriptLineWait(trimmed) Then
-                    FlushActorChunk(actorBuffer)
-                Else
+                FlushActorChunk(actorBuffer)
+                If agent Is Nothing OrElse agent.IsDisposed OrElse Not agent.TryExecuteScriptLineWait(trimmed) Then
                     actorBuffer.AppendLine(trimmed)
                 End If
             End If
@@ -485,8 +485,8 @@ Partial Public Class Actor_Toolkit
     End Sub
 
     ''' <summary>
-    ''' Unlike SaveScriptAsAts, this leaves _currentScriptPath and _scriptDirty unchanged, so a
-    ''' later Save still writes to the previous path. File errors are not caught here.
+    ''' Like SaveScriptAsAts, this makes the chosen file the script's path, so a later Save writes
+    ''' there. File errors are not caught here.
     ''' </summary>
     Private Sub SaveScriptAts()
         If _scriptForm Is Nothing OrElse _scriptForm.IsDisposed Then Return
@@ -499,6 +499,8 @@ Partial Public Class Actor_Toolkit
 
             Dim content As String = _scriptForm.TextBox1.Text
             File.WriteAllText(dlg.FileName, content, System.Text.Encoding.UTF8)
+            _currentScriptPath = dlg.FileName
+            _scriptDirty = False
             AddRecentFile(dlg.FileName)
         End Using
     End Sub
@@ -705,6 +707,8 @@ Partial Public Class Actor_Toolkit
     ' Show an open dialog for *.ATS and load into the editor (no auto-play here)
     Friend Sub LoadScriptAts()
         If _scriptForm Is Nothing OrElse _scriptForm.IsDisposed Then Return
+        ' Unsaved edits are offered for saving before another file replaces them.
+        If _scriptDirty AndAlso Not ConfirmSaveIfNeeded() Then Return
         Using dlg As New OpenFileDialog()
             dlg.Filter = "Actor Toolkit Script (*.ATS)|*.ats|All Files (*.*)|*.*"
             If dlg.ShowDialog(Me) <> DialogResult.OK Then Return

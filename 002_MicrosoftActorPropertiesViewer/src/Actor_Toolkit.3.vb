@@ -184,13 +184,14 @@ Partial Public Class Actor_Toolkit
             System.Diagnostics.Process.Start(Path.Combine(Application.StartupPath, "ACTORS"))
 
         Catch
+            If Not Directory.Exists(Path.Combine(Application.StartupPath, "ACTORS")) Then MsgBox("The ACTORS folder was not found beside the program.")
         End Try
 
     End Sub
 
     Private Sub OpenCHARSFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenCHARSFolderToolStripMenuItem.Click
         Try
-            System.Diagnostics.Process.Start("C:\WINDOWS\MSAGENT\CHARS")
+            System.Diagnostics.Process.Start(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "MSAGENT\CHARS"))
         Catch ex As Exception
             MsgBox("Microsoft Agent was not detected on this system. Please install Microsoft Agent before proceding.")
         End Try

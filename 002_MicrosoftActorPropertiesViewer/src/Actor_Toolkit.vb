@@ -45,7 +45,8 @@ Partial Public Class Actor_Toolkit
             viewer.Show()
             viewer.BringToFront()
             viewer.Activate()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, "Desktop Actor")
         End Try
     End Sub
 

@@ -38,6 +38,7 @@ Public Class Background
       cd.Color = SelectedColor
       If cd.ShowDialog() = DialogResult.OK Then
         SelectedColor = cd.Color
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
         PictureBox1.BackColor = SelectedColor
         ImagePathTextbox.Text = ""

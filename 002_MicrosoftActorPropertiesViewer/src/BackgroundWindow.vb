@@ -32,6 +32,7 @@ Public Class BackgroundWindow
         Try
             ' The image is cleared first, so the colour is visible even when the text cannot be
             ' parsed.
+            If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
             Me.BackgroundImage = Nothing
             ' accepts "Black", "#112233", "Navy", etc.
             Me.BackColor = ColorTranslator.FromHtml(colorText)

@@ -137,7 +137,8 @@ Public Class CharacterSizeAgent
             AgentScriptState.Remember(line)
             agentForm.InsertAgentLineAtTop(line)
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 End Class

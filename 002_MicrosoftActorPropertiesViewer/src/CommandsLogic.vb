@@ -127,8 +127,8 @@ Public Class SpeakCommand
         Dim token As Integer = win.ActorControl.Speak(Text, DurationMs)
 
         ' Only this token ends the wait, so other speech finishing does not advance the
-        ' script. The 12 s timeout applies whatever DurationMs is.
-        engine.WaitForSpeak(win.ActorControl, token, False, 12000)
+        ' script. The timeout is 12 s, or 2 s past DurationMs for longer speech.
+        engine.WaitForSpeak(win.ActorControl, token, False, Math.Max(12000, DurationMs + 2000))
         Return False
     End Function
 End Class

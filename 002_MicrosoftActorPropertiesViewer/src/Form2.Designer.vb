@@ -128,7 +128,7 @@ Partial Class Form2
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "ACT Files (*.ACT)|*.ACT|ANI Files (*.ANI)|*.ANI" & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.OpenFileDialog1.Filter = "ACT Files (*.ACT)|*.ACT|ANI Files (*.ANI)|*.ANI"
         Me.OpenFileDialog1.InitialDirectory = "ACTORS"
         '
         'Label4

@@ -257,7 +257,7 @@ Partial Class Form3
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "ACT Files (*.ACT)|*.ACT|ANI Files (*.ANI)|*.ANI" & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.OpenFileDialog1.Filter = "ACT Files (*.ACT)|*.ACT|ANI Files (*.ANI)|*.ANI"
         '
         'Panel1
         '

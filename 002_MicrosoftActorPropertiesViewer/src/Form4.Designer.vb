@@ -65,7 +65,7 @@ Partial Class Form4
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "ACT Files (*.ACT)|*.ACT|ANI Files (*.ANI)|*.ANI" & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.OpenFileDialog1.Filter = "ACT Files (*.ACT)|*.ACT|ANI Files (*.ANI)|*.ANI"
         '
         'TextBox1
         '

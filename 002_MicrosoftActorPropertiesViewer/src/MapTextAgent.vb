@@ -74,6 +74,7 @@ Public Class MapTextAgent
             Dim request As Object = activeCharacter.Speak(speakText, Nothing)
             agentForm.WaitForAgentRequestPublic(request)
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 

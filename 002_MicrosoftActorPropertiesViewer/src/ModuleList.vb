@@ -272,11 +272,13 @@ Public Class ModuleList
             Dim proc As Process = Process.Start(startInfo)
 
             ' Output is read to the end before WaitForExit, because waiting first could stall the
-            ' script once a redirected pipe buffer fills.
+            ' script once a redirected pipe buffer fills. Errors are read meanwhile for the same reason.
+            Dim errorsRead = proc.StandardError.ReadToEndAsync()
             Dim output As String = proc.StandardOutput.ReadToEnd()
-            Dim errors As String = proc.StandardError.ReadToEnd()
+            Dim errors As String = errorsRead.Result
 
             proc.WaitForExit()
+            proc.Dispose()
 
             ' Any text on standard error drops the whole run, including stdout lines that were
             ' already read.

@@ -149,7 +149,9 @@ Public Class RgnwndPropViewNoti
         ' The timer was stopped above, so a repeat call restarts the full duration rather than
         ' continuing the old countdown.
         _lifeTimer.Start()
-        ' Ensure we go away if the mdi moves or resizes.
+        ' Ensure we go away if the mdi moves or resizes. A repeat call adds no second handler.
+        RemoveHandler mdiParentForm.Move, AddressOf Parent_CloseTrigger
+        RemoveHandler mdiParentForm.Resize, AddressOf Parent_CloseTrigger
         AddHandler mdiParentForm.Move, AddressOf Parent_CloseTrigger
         AddHandler mdiParentForm.Resize, AddressOf Parent_CloseTrigger
     End Sub

@@ -38,7 +38,7 @@ Public Class SELNENEXEffectCommand
                 .FileName = exePath,
                 .Arguments = args,
                 .UseShellExecute = True
-            })
+            })?.Dispose()
         Catch ex As Exception
             MessageBox.Show("Failed to launch screen effect:" & Environment.NewLine & ex.Message, "Screen Effect Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

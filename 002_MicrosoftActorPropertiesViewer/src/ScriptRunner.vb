@@ -159,9 +159,10 @@ Public Class ScriptRunner
 
         'get the full values
         If parts.Length >= 1 Then colorText = parts(0).Trim()
-        ' TryParse sets the value to 0 when it fails. "Tint(Red, abc)" gives alpha 0, not 120.
+        ' An alpha that is not a number keeps the default: "Tint(Red, abc)" gives 120.
         ' "Tint(Blue, 80, 2000)" gives 80 and 2000.
-        If parts.Length >= 2 Then Integer.TryParse(parts(1).Trim(), alpha)
+        Dim parsedAlpha As Integer
+        If parts.Length >= 2 AndAlso Integer.TryParse(parts(1).Trim(), parsedAlpha) Then alpha = parsedAlpha
         If parts.Length >= 3 Then Integer.TryParse(parts(2).Trim(), duration)
 
         ' Strip quotes from first argument

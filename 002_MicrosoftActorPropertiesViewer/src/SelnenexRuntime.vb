@@ -62,13 +62,13 @@ Public Module SelnenexRuntime
                     Return "0"
                 End If
                 Dim num As Double
-                If Double.TryParse(_selnenexVars(key), num) Then
+                If Double.TryParse(_selnenexVars(key), NumberStyles.Any, CultureInfo.InvariantCulture, num) Then
                     Return num.ToString(CultureInfo.InvariantCulture)
                 End If
                 Return "0"
             End Function, RegexOptions.IgnoreCase)
 
-        text = ExpandMathFunctions(text)
+        text = ExpandMathFunctions(text, agentForm, actorForm, actorControl)
 
         ' SELNENEX.ActorProp("name")
         text = Regex.Replace(text, "SELNENEX\.ActorProp\(\s*""([^""]+)""\s*\)",
@@ -83,9 +83,9 @@ Public Module SelnenexRuntime
             End Function, RegexOptions.IgnoreCase)
 
         ' SELNENEX.Choose("a", "b", ...)
-        text = Regex.Replace(text, "SELNENEX\.Choose\((.*?)\)",
+        text = Regex.Replace(text, "SELNENEX\.Choose\(((?:""[^""]*""|[^"")])*)\)",
             Function(m As Match)
-                Dim choices As List(Of String) = ExtractQuotedArgs(m.Value.Replace("""""", """"))
+                Dim choices As List(Of String) = ExtractQuotedArgs(m.Value)
                 If choices.Count = 0 Then
                     Return ""
                 End If
@@ -151,7 +151,7 @@ Public Module SelnenexRuntime
 
             If depth <> 0 Then Exit While
 
-            args = SplitTopLevelArgs(text.Substring(argsStart, pos - argsStart - 1).Replace("""""", """"))
+            args = SplitTopLevelArgs(text.Substring(argsStart, pos - argsStart - 1))
             result = ""
             If args.Count >= 3 Then
                 Dim condition As String = ExpandFunctions(args(0), agentForm, actorForm, actorControl).Replace("""""", """")
@@ -409,7 +409,7 @@ Public Module SelnenexRuntime
     End Function
 
     ' SELNENEX.Math(expression)
-    Private Function ExpandMathFunctions(text As String) As String
+    Private Function ExpandMathFunctions(text As String, agentForm As Form3Agent, actorForm As Form3, actorControl As Object) As String
         Dim token As String = "SELNENEX.Math("
         Dim start As Integer = text.IndexOf(token, StringComparison.OrdinalIgnoreCase)
         While start >= 0
@@ -427,7 +427,7 @@ Public Module SelnenexRuntime
             Dim expr As String = text.Substring(argsStart, pos - argsStart - 1)
             Try
                 expr = expr.Replace("""""", """")
-                expr = ExpandFunctions(expr, Nothing, Nothing, Nothing)
+                expr = ExpandFunctions(expr, agentForm, actorForm, actorControl)
                 Dim dt As New DataTable()
                 Dim result As Object = dt.Compute(expr, "")
                 text = text.Substring(0, start) & Convert.ToString(result, CultureInfo.InvariantCulture) & text.Substring(pos)

@@ -117,7 +117,7 @@ Public Class SingAgent
         OutputTextbox.Text = "\Chr=""Monotone""\\Map=""" &
                              String.Join(" ", pitPieces.ToArray()) &
                              """=""" &
-                             String.Join(" ", syllables.ToArray()) &
+                             EscapeQuotes(String.Join(" ", syllables.ToArray())) &
                              """\"
     End Sub
 

@@ -71,7 +71,8 @@ Public Class SpeakWavAgent
 
             Dim req = ag.Speak(balloonText, wavPath)
             owner.WaitForAgentRequestPublic(req)
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
     Private Sub ClearBtn_Click(sender As Object, e As EventArgs) Handles ClearBtn.Click

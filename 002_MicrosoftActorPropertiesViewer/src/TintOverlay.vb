@@ -59,7 +59,8 @@ Friend NotInheritable Class TintOverlay
         ' Reading Handle creates the window if needed, so the styles apply before the first Show.
         SetClickThrough(_frm.Handle, clickThrough)
 
-        _endTick = Environment.TickCount + durationMs
+        ' TickDiff wraps as the tick counter does: now minus -durationMs is durationMs later.
+        _endTick = TickDiff(Environment.TickCount, -durationMs)
 
         If Not _frm.Visible Then
             _frm.Show()
@@ -115,9 +116,8 @@ Friend NotInheritable Class TintOverlay
     End Function
 
     Private Shared Function TickDiff(a As Integer, b As Integer) As Integer
-        ' The subtraction is done in Long so it cannot overflow; only a difference outside Integer
-        ' range reaches CInt.
-        Return CInt(CLng(a) - CLng(b))
+        ' The subtraction is done in Long and wrapped into Integer range, as the tick counter wraps.
+        Return CInt(((CLng(a) - CLng(b) + 2147483648L) And &HFFFFFFFFL) - 2147483648L)
     End Function
 
     Private Shared Sub SetClickThrough(hWnd As IntPtr, enabled As Boolean)
