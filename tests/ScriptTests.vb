@@ -66,12 +66,11 @@ Public Class ScriptTests
             Assert.Equal("Prop_STAR.ShowActor()", File.ReadAllText(c))
             Box(main).AppendText(Environment.NewLine & "Prop_STAR.HideActor()")
             Dim asked = AnswerMessage()   ' OK is no answer to Save? Yes/No/Cancel: the load is cancelled
-            Menu(main, "ToolStripButton5")
+            Answer(c) : Menu(main, "ToolStripButton5")
             Assert.Equal({"SELNENEX: Save current script?", "Prop_STAR.ShowActor()" & Environment.NewLine & "Prop_STAR.HideActor()"}, {asked(), Box(main).Text})
-            Box(main).Text = File.ReadAllText(c)
-            Menu(main, "ToolStripButton6")
-            Answer(b) : Menu(main, "ToolStripButton5")
-            Assert.Equal(File.ReadAllText(b), Box(main).Text)
+            Box(main).Clear()   ' an empty script is not asked about: the open dialog comes and takes c
+            Menu(main, "ToolStripButton5")
+            Assert.Equal(File.ReadAllText(c), Box(main).Text)
         Finally
             Quit(main)
             kept.Dispose()
