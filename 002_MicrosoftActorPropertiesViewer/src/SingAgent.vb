@@ -114,8 +114,9 @@ Public Class SingAgent
             Return
         End If
 
+        ' Both parts sit inside quoted Map values, so their quotes are doubled.
         OutputTextbox.Text = "\Chr=""Monotone""\\Map=""" &
-                             String.Join(" ", pitPieces.ToArray()) &
+                             EscapeQuotes(String.Join(" ", pitPieces.ToArray())) &
                              """=""" &
                              EscapeQuotes(String.Join(" ", syllables.ToArray())) &
                              """\"
@@ -218,9 +219,9 @@ Public Class SingAgent
             balloonText = BuildBalloonFromSyllables()
         End If
 
-        ' The balloon text sits inside a quoted Map value, so its quotes are doubled.
+        ' The sung and balloon texts sit inside quoted Map values, so their quotes are doubled.
         Return "\Chr=""Monotone""\" &
-           "\Map=""" & String.Join(" ", pitPieces.ToArray()) & """=""" & EscapeQuotes(balloonText) & """\"
+           "\Map=""" & EscapeQuotes(String.Join(" ", pitPieces.ToArray())) & """=""" & EscapeQuotes(balloonText) & """\"
     End Function
 
     Private Function BuildBalloonFromSyllables() As String
