@@ -138,7 +138,12 @@ Public Class RgnwndPropViewNoti
         ' Reset and occupy
         _lifeTimer.Stop()
         ' Owner must stay set to mdiParentForm, because SafeClose finds the parent's Move and
-        ' Resize handlers through Owner to remove them.
+        ' Resize handlers through Owner to remove them. A repeat call first drops the handlers it
+        ' added to the earlier owner.
+        If MyBase.Owner IsNot Nothing Then
+            RemoveHandler MyBase.Owner.Move, AddressOf Parent_CloseTrigger
+            RemoveHandler MyBase.Owner.Resize, AddressOf Parent_CloseTrigger
+        End If
         MyBase.Owner = mdiParentForm
         If mdiClient IsNot Nothing Then
             Me.Show(mdiClient) ' shows without activating the MdiClient either
@@ -149,9 +154,7 @@ Public Class RgnwndPropViewNoti
         ' The timer was stopped above, so a repeat call restarts the full duration rather than
         ' continuing the old countdown.
         _lifeTimer.Start()
-        ' Ensure we go away if the mdi moves or resizes. A repeat call adds no second handler.
-        RemoveHandler mdiParentForm.Move, AddressOf Parent_CloseTrigger
-        RemoveHandler mdiParentForm.Resize, AddressOf Parent_CloseTrigger
+        ' Ensure we go away if the mdi moves or resizes.
         AddHandler mdiParentForm.Move, AddressOf Parent_CloseTrigger
         AddHandler mdiParentForm.Resize, AddressOf Parent_CloseTrigger
     End Sub
