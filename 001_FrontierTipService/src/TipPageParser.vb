@@ -114,9 +114,6 @@ Public NotInheritable Class TipPageParser
                 Next
                 bodyText = sb.ToString()
             End If
-            If String.IsNullOrWhiteSpace(headerText) Then
-                headerText = tipName
-            End If
             If String.IsNullOrWhiteSpace(headerText) Then headerText = tipName
             If id <> 0 Then
                 Dim tipDef As New TipDefinition With {
@@ -206,13 +203,13 @@ Public NotInheritable Class TipPageParser
                 If n = "0"c Then
                     i += 2 : Continue While
                 ElseIf n = "r"c Then
-                    sb.Append(ChrW(13)) : i += 2 : Continue While
+                    sb.Append(vbCr) : i += 2 : Continue While
                 ElseIf n = "n"c Then
-                    sb.Append(ChrW(10)) : i += 2 : Continue While
+                    sb.Append(vbLf) : i += 2 : Continue While
                 ElseIf n = "t"c Then
-                    sb.Append(ChrW(9)) : i += 2 : Continue While
+                    sb.Append(vbTab) : i += 2 : Continue While
                 ElseIf n = "\"c Then
-                    sb.Append(ChrW(92)) : i += 2 : Continue While
+                    sb.Append("\"c) : i += 2 : Continue While
                 ElseIf n = """"c Then
                     sb.Append(""""c) : i += 2 : Continue While
                 ElseIf n = "x"c OrElse n = "X"c Then
