@@ -33,7 +33,6 @@ Public Class TipPopupForm
         _tipStyle = style
         _targetScreenPoint = targetScreenPoint
         _autoCloseMs = autoCloseMs
-        _PreferredArrow = _PreferredArrow
         ' Window basics
         FormBorderStyle = Windows.Forms.FormBorderStyle.None
         ShowInTaskbar = False
@@ -139,10 +138,9 @@ Public Class TipPopupForm
         Dim arrowW = 18
 
         ' Decide vertical direction (same logic as paint)
-        Dim targetBelow = (_targetScreenPoint.Y >= Me.Bottom)
         ' The tail goes on the bottom edge whenever the form's top lies above the target point. It
         ' goes on the top edge otherwise.
-        targetBelow = Me.Top < _targetScreenPoint.Y
+        Dim targetBelow = Me.Top < _targetScreenPoint.Y
 
         Dim path As New GraphicsPath()
         ' Balloon body = rect minus tail height
@@ -196,8 +194,6 @@ Public Class TipPopupForm
             ' drifts off the clipped edge.
             e.Graphics.DrawPath(p, path)
         End Using
-
-        Dim rc As New Rectangle(Padding.Left, Padding.Top, 0, 0)
 
         Dim x = Padding.Left
         Dim y = Padding.Top

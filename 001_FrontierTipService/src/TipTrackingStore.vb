@@ -24,7 +24,6 @@ Public Class TipTrackingStore
     End Function
 
     Public Sub IncrementShown(tipId As UShort)
-        Dim cur = GetShownCount(tipId)
-        _shownCount(tipId) = cur + 1
+        _shownCount(tipId) = GetShownCount(tipId) + 1
     End Sub
 End Class
