@@ -1,4 +1,4 @@
-' Library 001: tip file parser (L1), TipService (L2), FrontierTip (L3).
+' Library 001: tip file parser, TipService, FrontierTip.
 Public Class TipServiceTests
     Implements IDisposable
 
@@ -35,7 +35,7 @@ Public Class TipServiceTests
     End Function
 
     <Fact>
-    Public Sub L1_ParsesDefinesBlocksFlagsAndStrings()
+    Public Sub ParsesDefinesBlocksFlagsAndStrings()
         Dim tips = Parse("#define IDT_SAVE 0x0002", Block("IDT_SAVE", "0, 0, // Tracking = None, Modality = Modeless, Style = Alert", """Saving""", """Saved \""every\"" minute.\n""", """{cp who}"""))
         Dim t = tips(2)
         Assert.Equal({"IDT_SAVE", "Saving", "Saved ""every"" minute." & vbLf},
@@ -88,7 +88,7 @@ Public Class TipServiceTests
     End Sub
 
     <Fact>
-    Public Sub L2_LoadedTipTriggersOnlyOnce()
+    Public Sub LoadedTipTriggersOnlyOnce()
         Dim svc = Service("#define IDT_HI 1", "IDT_HI TIPS", "BEGIN", "0, 0, // Modality = Modeless", """Hi""", """Body""", "END")
         Dim h = Host(New Button())
         svc.TriggerTip(1, h, New Rectangle(10, 10, 20, 20))
@@ -128,7 +128,7 @@ Public Class TipServiceTests
     End Sub
 
     <Fact>
-    Public Sub L3_FrontierTipPointsAtTheControlCentre()
+    Public Sub FrontierTipPointsAtTheControlCentre()
         Dim b As New Button With {.Location = New Point(10, 20), .Size = New Size(80, 30)}
         Host(b)
         FrontierTip.Show("Refresh list", "This button refreshes the lists.", b, BalloonStyle.BottomCenter, 0, False, True)
