@@ -109,8 +109,8 @@ Public Class Background
       End If
 
       ' Copying into a new Bitmap lets the Using release the file that FromFile holds open.
-      Using files As Image = Image.FromFile(path)
-        PictureBox1.Image = New Bitmap(files)
+      Using loaded As Image = Image.FromFile(path)
+        PictureBox1.Image = New Bitmap(loaded)
       End Using
 
       PictureBox1.BackColor = Color.Black

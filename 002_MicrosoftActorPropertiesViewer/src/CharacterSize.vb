@@ -17,18 +17,18 @@ Public Class CharacterSize
 
     Private Sub CharacterSize_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            NumericUpDown1.Minimum = 100I
-            NumericUpDown1.Maximum = 500I
-            NumericUpDown1.Increment = 5I
-            NumericUpDown1.Value = 100I
+            NumericUpDown1.Minimum = 100
+            NumericUpDown1.Maximum = 500
+            NumericUpDown1.Increment = 5
+            NumericUpDown1.Value = 100
         Catch
         End Try
 
         ' Try to init from the current active actor’s scale
-        Dim alias1 As String = GetActiveAliasSafe()
+        Dim aliasName As String = GetActiveAliasSafe()
 
         Dim current As Integer
-        If alias1 <> "" AndAlso TryGetCurrentScale(alias1, current) Then
+        If aliasName <> "" AndAlso TryGetCurrentScale(aliasName, current) Then
             ' Assigning a Value outside Minimum..Maximum throws, so the scale is clamped first.
             If current < 100 Then current = 100
             If current > 500 Then current = 500

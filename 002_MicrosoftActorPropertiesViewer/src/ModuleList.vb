@@ -316,18 +316,18 @@ Public Class ModuleList
             speechText = speechText.Replace("""""", """")
 
             ' Lines reach the script only when this form's MDI parent is an Actor_Toolkit.
-            Dim child As Actor_Toolkit = TryCast(MdiParent, Actor_Toolkit)
+            Dim toolkit As Actor_Toolkit = TryCast(MdiParent, Actor_Toolkit)
 
             Dim currentAgentScriptName As String = "Agent_AGENT"
-            If child IsNot Nothing Then
-                currentAgentScriptName = child.GetSelectedAgentScriptName()
+            If toolkit IsNot Nothing Then
+                currentAgentScriptName = toolkit.GetSelectedAgentScriptName()
             End If
 
             Dim scriptLine As String =
                 currentAgentScriptName & ".Speak(" & """" & speechText.Replace("""", """""") & """" & ")"
 
-            If child IsNot Nothing Then
-                child.AddLineToScript(scriptLine)
+            If toolkit IsNot Nothing Then
+                toolkit.AddLineToScript(scriptLine)
             End If
 
             Exit Sub
@@ -343,9 +343,9 @@ Public Class ModuleList
     ''' Opens built-in forms through the Actor_Toolkit parent. Names match case-insensitively.
     ''' </summary>
     Private Sub LaunchInternalModule(internalLocation As String)
-        Dim child As Actor_Toolkit = TryCast(MdiParent, Actor_Toolkit)
+        Dim toolkit As Actor_Toolkit = TryCast(MdiParent, Actor_Toolkit)
 
-        If child Is Nothing Then
+        If toolkit Is Nothing Then
             MessageBox.Show(
                 "Could not find Actor Toolkit MDI parent.",
                 "Module Error",
@@ -357,9 +357,9 @@ Public Class ModuleList
 
         Select Case internalLocation.ToLowerInvariant()
             Case "internal:youtube-to-wav"
-                child.OpenChildForm(Of SpeakWavAgent)()
+                toolkit.OpenChildForm(Of SpeakWavAgent)()
             Case "internal:decompiler"
-                child.LaunchDecompilerModule()
+                toolkit.LaunchDecompilerModule()
             Case Else
                 MessageBox.Show(
                     "Unknown internal module: " & internalLocation,

@@ -88,7 +88,7 @@ Public Class PickMeForm
         End If
     End Sub
 
-    Private Sub Step2(delta As Integer, Optional greet As Boolean = False)
+    Private Sub StepBy(delta As Integer, Optional greet As Boolean = False)
         If _files Is Nothing OrElse _files.Length = 0 Then Exit Sub
         _index += delta
         ' Wraps at both ends: with 3 files, Back from 0 goes to 2 and Next from 2 goes to 0.
@@ -134,12 +134,12 @@ Public Class PickMeForm
 
     Private Sub BackBtn_Click(sender As Object, e As EventArgs) Handles BackBtn.Click
         ' Step back one (with wrap) and greet
-        Step2(-1, greet:=True)
+        StepBy(-1, greet:=True)
     End Sub
 
     Private Sub NextBtn_Click(sender As Object, e As EventArgs) Handles NextBtn.Click
         ' Step forward one (with wrap) and greet
-        Step2(+1, greet:=True)
+        StepBy(+1, greet:=True)
     End Sub
 
     Private Sub FrontierCircleButtonControl1_Click(sender As Object, e As EventArgs) Handles FrontierCircleButtonControl1.Click
