@@ -111,7 +111,6 @@ Public Class SpeakCommand
         If Not win.Visible Then win.Show()
 
         Try
-            Dim dbgAlias As String = AliasName
             Try
                 Dim dbgName As String = win.ActorControl.CharacterName
                 If String.IsNullOrWhiteSpace(dbgName) Then

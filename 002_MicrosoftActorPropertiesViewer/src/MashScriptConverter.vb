@@ -12,7 +12,7 @@ Public Class MashScriptConverter
     Public Function ConvertMashToSelnenex(ByVal mashScript As String) As String
         Dim output As New StringBuilder()
         ' CRLF is replaced before lone CR, so a Windows line break becomes one break, not two.
-        Dim lines As String() = mashScript.Replace("" & vbCrLf & "", "" & vbLf & "").Replace("" & vbCr & "", "" & vbLf & "").Split(New Char() {ControlChars.Lf})
+        Dim lines As String() = mashScript.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(New Char() {ControlChars.Lf})
 
         For Each line As String In lines
             Dim cleanLine As String = line.Trim()

@@ -45,7 +45,7 @@ Public Class ScreenTintWindow
             Return cp
         End Get
     End Property
-    Private Const WS_EX_TRANSPARENT As Integer = &H20S
+    Private Const WS_EX_TRANSPARENT As Integer = &H20
     Private Const WS_EX_LAYERED As Integer = &H80000
     Private Const WS_EX_NOACTIVATE As Integer = &H8000000
     Private Const WS_EX_TOOLWINDOW As Integer = &H80

@@ -105,7 +105,7 @@ Public Class ScriptEngine
         ClearWaitHandlers()
         _queue.Clear()
 
-        For i = 1 To 64
+        For i = 1 To ActorStage.MaxSlots
             Dim win As ActorSlotForm = _stage.GetSlot(i)
             Try : win.ActorControl.StopSpeaking() : Catch : End Try
             Try : win.ActorControl.StopPlayback() : Catch : End Try

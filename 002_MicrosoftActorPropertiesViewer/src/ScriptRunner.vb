@@ -286,8 +286,7 @@ Public Class ScriptRunner
     End Function
 
     Private Shared Function ParseSoundEffectCommand(line As String) As SoundEffectCommand
-        Dim pathText As String = ExtractSingleStringArg(line)
-        Return New SoundEffectCommand() With {.FilePath = pathText}
+        Return New SoundEffectCommand() With {.FilePath = ExtractSingleStringArg(line)}
     End Function
 
 End Class
