@@ -1,4 +1,4 @@
-' Download Actors (A15), Settings (M3) and MACE (Module) (G9).
+' Download Actors, Settings and MACE (Module).
 Public Class ScreensTests
 
     ' The Settings test makes the main form: a recovery file left behind must not stop it.

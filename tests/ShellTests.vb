@@ -1,4 +1,4 @@
-' The shell of the started program: tools list (P4), Window/View (P5), Edit (P6), About (P7), ReadMe (P8), Exit (P9), Modules (M1).
+' The shell of the started program: tools list, Window/View, Edit, About, ReadMe, Exit, Modules.
 Public Class ShellTests
     ' Some tests make the main form without Start: a recovery file left behind must not stop them.
     Public Sub New()

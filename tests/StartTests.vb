@@ -1,5 +1,5 @@
-' The start (P1): the main window as the program joins it (My.Forms.Actor_Toolkit), its Load and its children;
-' the welcome window (P3): New, Recent and "Don't show this window in the future".
+' The start: the main window as the program joins it (My.Forms.Actor_Toolkit), its Load and its children;
+' the welcome window: New, Recent and "Don't show this window in the future".
 Public Class StartTests
     Private Shared Function Welcome() As StartupWindow
         Return Application.OpenForms.OfType(Of StartupWindow)().SingleOrDefault()
