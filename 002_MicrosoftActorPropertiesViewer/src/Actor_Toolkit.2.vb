@@ -370,10 +370,9 @@ Partial Public Class Actor_Toolkit
 
     Private Sub BtnPlayScript_Click(sender As Object, e As EventArgs)
         Try
-            Dim agent1 As Form3Agent = Form3Agent.Instance
             ' On any failure the runner is stopped and the guide panels are restored, so the UI is
             ' not left hidden.
-            _runner.RunHybrid(_stage, agent1, _scriptForm.TextBox1.Text)
+            _runner.RunHybrid(_stage, Form3Agent.Instance, _scriptForm.TextBox1.Text)
             ' The guide is hidden only after RunHybrid returns without throwing.
             If My.Settings.HideGuideWhenScripting = True Then
                 Panel4.Visible = False
@@ -746,13 +745,13 @@ Partial Public Class Actor_Toolkit
 
     Private Sub NewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewToolStripMenuItem.Click
         If Not ConfirmSaveIfNeeded() Then Return
-        ResetWorkspace2()
+        ResetWorkspaceAndAgents()
     End Sub
 
     ''' <summary>
     ''' This differs from ResetWorkspace only in also unloading the agents held by the Agent window.
     ''' </summary>
-    Friend Sub ResetWorkspace2()
+    Friend Sub ResetWorkspaceAndAgents()
         ' Stop any currently playing script
         Try
             ' A failing Stop is ignored so that the stage and editor are still cleared.
@@ -794,8 +793,7 @@ Partial Public Class Actor_Toolkit
 
     Private Sub PlayScriptToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PlayScriptToolStripMenuItem.Click
         Try
-            Dim agent1 As Form3Agent = Form3Agent.Instance
-            _runner.RunHybrid(_stage, agent1, _scriptForm.TextBox1.Text)
+            _runner.RunHybrid(_stage, Form3Agent.Instance, _scriptForm.TextBox1.Text)
             If My.Settings.HideGuideWhenScripting = True Then
                 Panel4.Visible = False
                 Panel4.Hide()

@@ -33,7 +33,7 @@ Partial Public Class Actor_Toolkit
         ' Display the new form.
         ChildForm.Show()
     End Sub
-    Private Sub OpenFile2(ByVal sender As Object, ByVal e As EventArgs) Handles OpenToolStripMenuItem.Click
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OpenToolStripMenuItem.Click
         Try
             Dim viewer As New PetForm
 
@@ -150,7 +150,7 @@ Partial Public Class Actor_Toolkit
 
             ' Ensure the instance is not null and the form is not disposed
             If form3Agent IsNot Nothing AndAlso Not form3Agent.IsDisposed Then
-                ' Get the selected agent script name from Form3 using the new function
+                ' Get the selected agent script name from Form3
                 Return form3Agent.GetSelectedAgentScriptName()
             End If
         Catch

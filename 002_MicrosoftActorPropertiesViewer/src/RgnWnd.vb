@@ -44,7 +44,7 @@ Public Class Rgnwnd
         ' False leaves both the workspace and this menu as they were.
         Dim proceed As Boolean = Actor_Toolkit.ConfirmSaveIfNeeded()
         If proceed Then
-            Actor_Toolkit.ResetWorkspace2()
+            Actor_Toolkit.ResetWorkspaceAndAgents()
             Me.Close()
         End If
     End Sub
