@@ -136,8 +136,7 @@ Public Class Form2
         Try
             ActionComboBox.Items.Clear()
             For Each id In ids
-                Dim displayText As String = GetDisplayNameForId(id)
-                ActionComboBox.Items.Add(New ActionItem(displayText, id))
+                ActionComboBox.Items.Add(New ActionItem(GetDisplayNameForId(id), id))
             Next
             ' Selecting the first item lets Play work without the user choosing one.
             If ActionComboBox.Items.Count > 0 Then

@@ -117,13 +117,13 @@ Public Class Form3
     Private Sub EnsureActiveFromCombo()
         If Stage Is Nothing Then Throw New Exception("Stage not set.")
         If ComboBoxActors.SelectedItem Is Nothing Then Throw New Exception("Select an actor first.")
-        Dim alias0 As String = ComboBoxActors.SelectedItem.ToString().Trim()
-        If alias0.Length = 0 Then Throw New Exception("Select an actor first.")
+        Dim actorAlias As String = ComboBoxActors.SelectedItem.ToString().Trim()
+        If actorAlias.Length = 0 Then Throw New Exception("Select an actor first.")
 
         ' Reusing the bound slot keeps one alias from ever occupying two slots.
-        If Stage.IsAliasBound(alias0) Then
-            Dim existing = Stage.Resolve(alias0)
-            _activeAlias = alias0
+        If Stage.IsAliasBound(actorAlias) Then
+            Dim existing = Stage.Resolve(actorAlias)
+            _activeAlias = actorAlias
             _activeSlotId = existing.SlotId
             Stage.SetActiveSlot(existing.SlotId)
             ' The direct call refreshes this form even if the stage raises no ActiveSlotChanged
@@ -140,26 +140,26 @@ Public Class Form3
         Dim slot = Stage.GetSlot(slotId)
         Dim actorsDir = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ACTORS")
         ' Tries the upper-case extension first. The error message always shows the .ACT form.
-        Dim actPath = IO.Path.Combine(actorsDir, alias0 & ".ACT")
+        Dim actPath = IO.Path.Combine(actorsDir, actorAlias & ".ACT")
         If Not IO.File.Exists(actPath) Then
-            actPath = IO.Path.Combine(actorsDir, alias0 & ".act")
+            actPath = IO.Path.Combine(actorsDir, actorAlias & ".act")
         End If
         If Not IO.File.Exists(actPath) Then
-            Throw New Exception("Actor file not found: " & IO.Path.Combine("ACTORS", alias0 & ".ACT"))
+            Throw New Exception("Actor file not found: " & IO.Path.Combine("ACTORS", actorAlias & ".ACT"))
         End If
 
         slot.ActorControl.TransparencyColor = My.Settings.DefaultTransparencyColor
         slot.ActorControl.Visible = True
         slot.ActorControl.SourceFile = actPath
         ' Bound only after SourceFile is set, so a load that throws leaves the alias unbound.
-        Stage.BindAlias(alias0, slotId)
+        Stage.BindAlias(actorAlias, slotId)
 
-        _activeAlias = alias0
+        _activeAlias = actorAlias
         _activeSlotId = slotId
         Stage.SetActiveSlot(slotId)
         If Not slot.Visible Then slot.Show()
         slot.Location = GetDefaultSpawnScreenPoint()
-        Record($"Actor_{alias0}.Form.ID = {slotId}")
+        Record($"Actor_{actorAlias}.Form.ID = {slotId}")
         SetActiveSlot(slotId)
     End Sub
     ''' <summary>
@@ -231,10 +231,10 @@ Public Class Form3
     Private Shared Function MakeAlias(characterName As String, actPath As String) As String
         Dim baseName As String = characterName
         If String.IsNullOrEmpty(baseName) Then baseName = Path.GetFileNameWithoutExtension(actPath)
-        Dim alias0 As String = Regex.Replace(baseName, "[^\w]", "")
-        If String.IsNullOrEmpty(alias0) Then alias0 = "Actor"
-        If Not Regex.IsMatch(alias0, "^[A-Za-z_]\w*$") Then alias0 = "_" & alias0
-        Return alias0
+        Dim actorAlias As String = Regex.Replace(baseName, "[^\w]", "")
+        If String.IsNullOrEmpty(actorAlias) Then actorAlias = "Actor"
+        If Not Regex.IsMatch(actorAlias, "^[A-Za-z_]\w*$") Then actorAlias = "_" & actorAlias
+        Return actorAlias
     End Function
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Stage Is Nothing Then
@@ -258,12 +258,12 @@ Public Class Form3
                 slot.ActorControl.Visible = True
                 slot.ActorControl.SourceFile = fileName
 
-                Dim alias0 As String = MakeAlias(slot.ActorControl.CharacterName, fileName)
+                Dim actorAlias As String = MakeAlias(slot.ActorControl.CharacterName, fileName)
 
                 ' From here on the slot stays bound even if a later step throws; the catch only
                 ' reports the error.
-                Stage.BindAlias(alias0, slotId)
-                _activeAlias = alias0
+                Stage.BindAlias(actorAlias, slotId)
+                _activeAlias = actorAlias
                 _activeSlotId = slotId
                 TextBox1.Text = slot.ActorControl.CharacterName
                 If Not slot.Visible Then slot.Show()
@@ -283,8 +283,7 @@ Public Class Form3
                 Try
                     ActionComboBox.Items.Clear()
                     For Each id In actions
-                        Dim label As String = GetDisplayNameForId(id)
-                        ActionComboBox.Items.Add(New ActionItem(label, id))
+                        ActionComboBox.Items.Add(New ActionItem(GetDisplayNameForId(id), id))
                     Next
                     If ActionComboBox.Items.Count > 0 Then
                         ActionComboBox.SelectedIndex = 0
@@ -401,7 +400,7 @@ Public Class Form3
     Private Shared Function LoadDefaultActionsMap(ByVal actPath As String) As Dictionary(Of Integer, String)
         Dim map As New Dictionary(Of Integer, String)
 
-        Dim appProgramDataDefaultActions As String =
+        Dim appFolderDefaultActions As String =
             Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "defaultactions.h")
         Dim actorsFolderDefaultActions As String =
             Path.Combine(Path.GetDirectoryName(actPath), "defaultactions.h")
@@ -409,8 +408,8 @@ Public Class Form3
 
         ' The file in the application folder takes priority over one beside the actor file. If
         ' neither exists, the empty map gives every action the "actionUnknown" label.
-        If File.Exists(appProgramDataDefaultActions) Then
-            chosenPath = appProgramDataDefaultActions
+        If File.Exists(appFolderDefaultActions) Then
+            chosenPath = appFolderDefaultActions
         ElseIf File.Exists(actorsFolderDefaultActions) Then
             chosenPath = actorsFolderDefaultActions
         End If

@@ -17,9 +17,7 @@ Public Class Form4
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' Button1 is hidden in the designer, so this handler runs only if the button is made
         ' visible. It is the only open path that sets a starting folder.
-        Dim currentDir As String = Path.Combine(Application.StartupPath, "ACTORS")
-        ' Supply the current passed path
-        OpenFileDialog1.InitialDirectory = currentDir
+        OpenFileDialog1.InitialDirectory = Path.Combine(Application.StartupPath, "ACTORS")
         If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
             Dim filename As String = OpenFileDialog1.FileName
 
@@ -38,12 +36,12 @@ Public Class Form4
                 ' shows as "1024 KB". MB starts at 1,049,600 bytes, which shows as "1.00 MB".
                 If fileSizeInKB < 1025 Then
                     ' If file size is smaller than 1024 KB, display in kilobytes
-                    fileSizeFormatted = "" & Math.Round(fileSizeInKB).ToString("0") & " KB"
+                    fileSizeFormatted = Math.Round(fileSizeInKB).ToString("0") & " KB"
                 Else
                     ' If file size is 1 MB or larger, display in megabytes with two decimal places
                     Dim fileSizeInMB As Double = (fileInfo.Length / (1024 * 1024)) ' Convert to megabytes
                     ' An example is 1,572,864 bytes, which shows as "1.50 MB".
-                    fileSizeFormatted = "" & fileSizeInMB.ToString("0.00") & " MB"
+                    fileSizeFormatted = fileSizeInMB.ToString("0.00") & " MB"
                 End If
                 Dim sb As New System.Text.StringBuilder()
                 sb.AppendLine("{{Actor data table")
@@ -111,11 +109,11 @@ Public Class Form4
                 Dim fileSizeFormatted As String
                 If fileSizeInKB < 1025 Then
                     ' If file size is smaller than 1024 KB, display in kilobytes
-                    fileSizeFormatted = "" & Math.Round(fileSizeInKB).ToString("0") & " KB"
+                    fileSizeFormatted = Math.Round(fileSizeInKB).ToString("0") & " KB"
                 Else
                     ' If file size is 1 MB or larger, display in megabytes with two decimal places
                     Dim fileSizeInMB As Double = (fileInfo.Length / (1024 * 1024)) ' Convert to megabytes
-                    fileSizeFormatted = "" & fileSizeInMB.ToString("0.00") & " MB"
+                    fileSizeFormatted = fileSizeInMB.ToString("0.00") & " MB"
                 End If
                 Dim sb As New System.Text.StringBuilder()
                 sb.AppendLine("{{Actor data table")
@@ -183,11 +181,11 @@ Public Class Form4
                 Dim fileSizeFormatted As String
                 If fileSizeInKB < 1025 Then
                     ' If file size is smaller than 1024 KB, display in kilobytes
-                    fileSizeFormatted = "" & Math.Round(fileSizeInKB).ToString("0") & " KB"
+                    fileSizeFormatted = Math.Round(fileSizeInKB).ToString("0") & " KB"
                 Else
                     ' If file size is 1 MB or larger, display in megabytes with two decimal places
                     Dim fileSizeInMB As Double = (fileInfo.Length / (1024 * 1024)) ' Convert to megabytes
-                    fileSizeFormatted = "" & fileSizeInMB.ToString("0.00") & " MB"
+                    fileSizeFormatted = fileSizeInMB.ToString("0.00") & " MB"
                 End If
                 Dim sb As New System.Text.StringBuilder()
                 sb.AppendLine("{{Actor data table")
