@@ -131,7 +131,7 @@ Public Class Background
 
   Private Shared Function EscapeQuotes(value As String) As String
     If value Is Nothing Then Return ""
-    Return value.Replace(Chr(34), Chr(34) & Chr(34))
+    Return value.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote)
   End Function
 
 End Class

@@ -19,7 +19,7 @@ Public Class MapTextAgent
     Private Shared Function EscapeQuotes(ByVal s As String) As String
         ' A missing string becomes empty so the script text can still be built.
         If s Is Nothing Then Return ""
-        Return s.Replace(Chr(34), Chr(34) & Chr(34))
+        Return s.Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote)
     End Function
 
     Private Sub BeforeTextbox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeforeTextbox.TextChanged
@@ -64,9 +64,7 @@ Public Class MapTextAgent
             Dim speakText As String = before & "\Map=""" & EscapeQuotes(spoken) & """=""" & EscapeQuotes(balloon) & """\" & after
             ' Quotes, the tag's own too, are doubled only for the script copy, because it sits inside
             ' a Speak("...") string literal; say "hi" becomes say ""hi"".
-            Dim scriptedSpokenText As String = EscapeQuotes(speakText)
-
-            Dim scriptedLine As String = agentForm.MakeAgentLine("Speak(""" & scriptedSpokenText & """)")
+            Dim scriptedLine As String = agentForm.MakeAgentLine("Speak(""" & EscapeQuotes(speakText) & """)")
             ' The line is recorded and appended before speaking, so it stays in the script even if
             ' Speak throws.
             AgentScriptState.Remember(scriptedLine)
@@ -89,11 +87,11 @@ Public Class MapTextAgent
         If _exampleIndex >= _examples.Length Then
             _exampleIndex = 0
         End If
-        Dim ex As MapTextExample = _examples(_exampleIndex)
-        BeforeTextbox.Text = ex.BeforeText
-        SpokenTextbox.Text = ex.SpokenText
-        BalloonTextbox.Text = ex.BalloonText
-        AfterTextbox.Text = ex.AfterText
+        Dim example As MapTextExample = _examples(_exampleIndex)
+        BeforeTextbox.Text = example.BeforeText
+        SpokenTextbox.Text = example.SpokenText
+        BalloonTextbox.Text = example.BalloonText
+        AfterTextbox.Text = example.AfterText
     End Sub
 
 End Class
